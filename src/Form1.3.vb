@@ -1,0 +1,5 @@
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+    Implements System.Windows.Forms.IMessageFilter
+
+End Class
