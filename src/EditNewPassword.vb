@@ -53,7 +53,7 @@ Partial Public Class EditNewPassword
 
             If Me.Text = "Add New Password Record" Then
 
-                fs = New FileStream("c:\program files\pelsatra\security browser\precords.txt", FileMode.Append)
+                fs = New FileStream(installFolder & "precords.txt", FileMode.Append)
                 sw = New StreamWriter(fs)
 
                 sw.Write(ConvertString(txtbox_url.Text) & Chr(13) & Chr(10))

@@ -31,12 +31,6 @@ Partial Public Class Form1
 
     Dim getinfo As Boolean = True
 
-    ''' <summary>
-    ''' Field initializers like this one run after MyBase.New() but before the constructor's
-    ''' InitializeComponent call, so these objects exist before any designer control does.
-    ''' </summary>
-    Dim ie As New SHDocVw.InternetExplorerClass()
-    Dim browser2 As New AxSHDocVw.AxWebBrowser()
     Dim gohome As Boolean = True
     ''' <summary>
     ''' VB array bounds give the upper index, so BackButtonArray(0) and ForwardButtonArray(0) each

@@ -43,9 +43,9 @@ Implements IMessageFilter
                 regVersion.SetValue("PopupBlockerOn", "T")
 
                 Dim sFldrExists As String
-                sFldrExists = System.IO.Directory.Exists("C:\Program Files\ESD Technologies\Security Browser\favorites")
+                sFldrExists = System.IO.Directory.Exists(installFolder & "favorites")
                 If Not CType(sFldrExists, Boolean) Then
-                    System.IO.Directory.CreateDirectory("C:\Program Files\ESD Technologies\Security Browser\favorites\")
+                    System.IO.Directory.CreateDirectory(installFolder & "favorites/")
                 End If
                 sFldrExists = CType(False, String)
                 sFldrExists = System.IO.Directory.Exists("C:\Documents and Settings\Administrator\Favorites")
@@ -56,14 +56,14 @@ Implements IMessageFilter
                     For i = 0 To f.Length - 1
                         ' Existing files are overwritten. The target name is the source path with
                         ' the source folder prefix removed, so only the file name is kept.
-                        System.IO.File.Copy(f(i), "C:\Program Files\ESD Technologies\Security Browser\favorites\" & f(i).Replace("C:\Documents and Settings\Administrator\Favorites\", ""), True)
+                        System.IO.File.Copy(f(i), installFolder & "favorites/" & f(i).Replace("C:\Documents and Settings\Administrator\Favorites\", ""), True)
                     Next i
                 End If
                 fileexists = False
-                fileexists = System.IO.File.Exists("C:\Program Files\ESD Technologies\Security Browser\precords.txt")
+                fileexists = System.IO.File.Exists(installFolder & "precords.txt")
                 If fileexists = True Then
                 Else
-                    System.IO.File.Create("C:\Program Files\ESD Technologies\Security Browser\precords.txt")
+                    System.IO.File.Create(installFolder & "precords.txt").Close()
                 End If
 
                 ' Seeding the date here means the update prompt cannot appear until at least 7
@@ -245,7 +245,7 @@ Implements IMessageFilter
         menuitem = objCurMenuItem.Text
         ' The menu item text must match the favorite's file name without the ".url" extension, or
         ' the file cannot be opened.
-        fs = New FileStream("C:\Program Files\ESD Technologies\Security Browser\favorites\" & menuitem & ".url", FileMode.Open)
+        fs = New FileStream(installFolder & "favorites/" & menuitem & ".url", FileMode.Open)
         sr = New StreamReader(fs)
         EndOfFile = sr.ReadLine()
         While Not EndOfFile = Nothing

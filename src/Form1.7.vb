@@ -194,7 +194,7 @@ Partial Public Class Form1
 
         If PopupBlockerOn = True And BlockAllPopups = False Then
             possibleAd = True
-            keyValue = "Software\IXNEDEXTechnologies\SecurityBrowser"
+            keyValue = "Software\PelsaTra\SecurityBrowser"
             regVersion = Registry.LocalMachine.OpenSubKey(keyValue, True)
             regVersion.SetValue("Go1HomePage", "True")
             regVersion.Close()
@@ -329,7 +329,7 @@ Partial Public Class Form1
     Private Sub CMFillPassword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMFillPassword.Click
         Dim password, username As String
         browser2 = TabStrip1.Controls.Item(selectedTab).Controls.Item(0)
-        fs = New FileStream("c:\program files\ixnedex technologies\security browser\precords.txt", FileMode.Open)
+        fs = New FileStream(installFolder & "precords.txt", FileMode.Open)
         sr = New StreamReader(fs)
         EndOfFile = convertString2(sr.ReadLine())
 

@@ -17,10 +17,10 @@ Partial Public Class Form1
         ' showing.
         s = AxInet1.OpenURL(browser2.LocationURL)
         ' The old file is removed first, so the viewer never shows text from an earlier page.
-        If File.Exists("c:\program files\pelsatra\security browser\temp.txt") Then
-            File.Delete("c:\program files\pelsatra\security browser\temp.txt")
+        If File.Exists(installFolder & "temp.txt") Then
+            File.Delete(installFolder & "temp.txt")
         End If
-        fs = New FileStream("C:\Program Files\PelsaTra\Security Browser\temp.txt", FileMode.Create)
+        fs = New FileStream(installFolder & "temp.txt", FileMode.Create)
         sw = New StreamWriter(fs)
         sw.Write(s)
         sw.Close()
@@ -29,7 +29,7 @@ Partial Public Class Form1
             ' Spins on the UI thread until the Inet control is idle before the file is opened.
             Do While AxInet1.StillExecuting
             Loop
-            Shell("C:\windows\notepad.exe c:\program files\pelsatra\security browser\temp.txt", AppWinStyle.NormalFocus, False, -1)
+            Shell("C:\windows\notepad.exe " & installFolder & "temp.txt", AppWinStyle.NormalFocus, False, -1)
         Catch ex As Exception
             Dim result As Short
             result = MsgBox("Can not find outlook Express.")

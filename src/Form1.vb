@@ -55,7 +55,7 @@ Partial Public Class Form1
     ''' WithEvents ties Handles clauses to whichever object this holds. Assigning a new instance
     ''' moves those handlers to it, and assigning Nothing detaches them.
     ''' </summary>
-    Private WithEvents ie As SHDocVw.InternetExplorer
+    Private WithEvents ie As SHDocVw.InternetExplorer = New SHDocVw.InternetExplorerClass()
     Private WebDoc As mshtml.HTMLDocument
     ''' <summary>
     ''' Short holds values from -32768 to 32767. With integer overflow checking on, stepping past
@@ -72,9 +72,10 @@ Partial Public Class Form1
     Private commandLineArgs() As String
     Private weatherZipCode As String
     ''' <summary>
-    ''' As a WithEvents field, the Handles clauses follow whatever control is assigned here.
+    ''' As a WithEvents field, the Handles clauses follow whatever control is assigned here. Its
+    ''' initializer runs before InitializeComponent, so Form1_Resize finds a browser before Form1_Load.
     ''' </summary>
-    Friend WithEvents browser2 As AxSHDocVw.AxWebBrowser
+    Friend WithEvents browser2 As New AxSHDocVw.AxWebBrowser()
     Private tabpage As TabStripPage
     Friend selectedTab As Short
 
@@ -150,7 +151,7 @@ Partial Public Class Form1
     Friend WithEvents HistoryToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents FormWizardToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents PasswordWizardToolStripMenuItem As ToolStripMenuItem
-    Private doc As HTMLDocument
+    Private doc As mshtml.HTMLDocument
     ''' <summary>
     ''' Friend fields can be read and written by any code in the same assembly, not only by this
     ''' form.

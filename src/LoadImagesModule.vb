@@ -105,134 +105,134 @@ Module LoadImagesModule
     Friend Sub LoadImages()
 
         'load back button images
-        back_image_grey = Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\back_grey.gif")
-        back_image = Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\back.gif")
-        back_image_hot = Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\back_hot.jpg")
-        back_image_click = Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\back_click.jpg")
+        back_image_grey = Drawing.Image.FromFile(installFolder & "icons/back_grey.gif")
+        back_image = Drawing.Image.FromFile(installFolder & "icons/back.gif")
+        back_image_hot = Drawing.Image.FromFile(installFolder & "icons/back_hot.jpg")
+        back_image_click = Drawing.Image.FromFile(installFolder & "icons/back_click.jpg")
 
         'back button is not enabled
         Form1.pic_back.Image = back_image_grey
 
         'load forward button images
-        forward_image_grey = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\forward_grey.gif")
-        forward_image = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\forward.gif")
-        forward_image_hot = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\forward_hot.jpg")
-        forward_image_click = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\forward_click.jpg")
+        forward_image_grey = System.Drawing.Image.FromFile(installFolder & "icons/forward_grey.gif")
+        forward_image = System.Drawing.Image.FromFile(installFolder & "icons/forward.gif")
+        forward_image_hot = System.Drawing.Image.FromFile(installFolder & "icons/forward_hot.jpg")
+        forward_image_click = System.Drawing.Image.FromFile(installFolder & "icons/forward_click.jpg")
 
         'forwrd button is not enabled
         Form1.pic_forward.Image = forward_image_grey
 
         'load stop button images
-        stop_image_grey = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\stop_grey.gif")
-        stop_image = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\stop.gif")
-        stop_image_hot = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\stop_hot.jpg")
-        stop_image_click = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\stop_click.jpg")
+        stop_image_grey = System.Drawing.Image.FromFile(installFolder & "icons/stop_grey.gif")
+        stop_image = System.Drawing.Image.FromFile(installFolder & "icons/stop.gif")
+        stop_image_hot = System.Drawing.Image.FromFile(installFolder & "icons/stop_hot.jpg")
+        stop_image_click = System.Drawing.Image.FromFile(installFolder & "icons/stop_click.jpg")
 
         'stop button is not enabled
         Form1.pic_stop.Image = stop_image_grey
 
         'load refresh images
-        refresh_image = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\refresh.gif")
-        refresh_image_hot = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\refresh_hot.jpg")
-        refresh_image_click = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\refresh_click.jpg")
+        refresh_image = System.Drawing.Image.FromFile(installFolder & "icons/refresh.gif")
+        refresh_image_hot = System.Drawing.Image.FromFile(installFolder & "icons/refresh_hot.jpg")
+        refresh_image_click = System.Drawing.Image.FromFile(installFolder & "icons/refresh_click.jpg")
 
         'refresh button is enabled
         Form1.pic_refresh.Image = refresh_image
 
 
         'load home button sequences
-        home_image = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\home.gif")
-        home_image_hot = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\home_hot.jpg")
-        home_image_click = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\home_click.jpg")
+        home_image = System.Drawing.Image.FromFile(installFolder & "icons/home.gif")
+        home_image_hot = System.Drawing.Image.FromFile(installFolder & "icons/home_hot.jpg")
+        home_image_click = System.Drawing.Image.FromFile(installFolder & "icons/home_click.jpg")
 
         Form1.pic_home.Image = home_image
 
         'load print button sequences
-        print_image = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\print.gif")
-        print_image_hot = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\print_hot.jpg")
-        print_image_click = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\print_click.jpg")
+        print_image = System.Drawing.Image.FromFile(installFolder & "icons/print.gif")
+        print_image_hot = System.Drawing.Image.FromFile(installFolder & "icons/print_hot.jpg")
+        print_image_click = System.Drawing.Image.FromFile(installFolder & "icons/print_click.jpg")
 
 
         Form1.pic_print.Image = print_image
 
         'load history button sequences
-        history_image = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\history.gif")
-        history_image_hot = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\history_hot.jpg")
-        history_image_click = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\history_click.jpg")
+        history_image = System.Drawing.Image.FromFile(installFolder & "icons/history.gif")
+        history_image_hot = System.Drawing.Image.FromFile(installFolder & "icons/history_hot.jpg")
+        history_image_click = System.Drawing.Image.FromFile(installFolder & "icons/history_click.jpg")
 
         Form1.pic_history.Image = history_image
 
         'load favorites button sequences
-        favorites_image = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\favorites.gif")
-        favorites_image_hot = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\favorites_hot.jpg")
-        favorites_image_click = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\favorites_click.jpg")
+        favorites_image = System.Drawing.Image.FromFile(installFolder & "icons/favorites.gif")
+        favorites_image_hot = System.Drawing.Image.FromFile(installFolder & "icons/favorites_hot.jpg")
+        favorites_image_click = System.Drawing.Image.FromFile(installFolder & "icons/favorites_click.jpg")
 
 
         Form1.pic_favorites.Image = favorites_image
 
         'load mail button sequences
-        mail_image = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\mail.gif")
-        mail_image_hot = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\mail_hot.jpg")
-        mail_image_click = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\mail_click.jpg")
+        mail_image = System.Drawing.Image.FromFile(installFolder & "icons/mail.gif")
+        mail_image_hot = System.Drawing.Image.FromFile(installFolder & "icons/mail_hot.jpg")
+        mail_image_click = System.Drawing.Image.FromFile(installFolder & "icons/mail_click.jpg")
 
 
         Form1.pic_email.Image = mail_image
 
         'load password wizard button sequences
-        password_wizard_image = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\password_wizard.gif")
-        password_wizard_image_hot = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\password_wizard_hot.jpg")
-        password_wizard_image_click = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\password_wizard_click.jpg")
+        password_wizard_image = System.Drawing.Image.FromFile(installFolder & "icons/password_wizard.gif")
+        password_wizard_image_hot = System.Drawing.Image.FromFile(installFolder & "icons/password_wizard_hot.jpg")
+        password_wizard_image_click = System.Drawing.Image.FromFile(installFolder & "icons/password_wizard_click.jpg")
 
         Form1.pic_password.Image = password_wizard_image
 
 
         'load form wizard button sequences
-        form_wizard_image = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\form_wizard.gif")
-        form_wizard_image_hot = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\form_wizard_hot.jpg")
-        form_wizard_image_click = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\form_wizard_click.jpg")
+        form_wizard_image = System.Drawing.Image.FromFile(installFolder & "icons/form_wizard.gif")
+        form_wizard_image_hot = System.Drawing.Image.FromFile(installFolder & "icons/form_wizard_hot.jpg")
+        form_wizard_image_click = System.Drawing.Image.FromFile(installFolder & "icons/form_wizard_click.jpg")
 
         Form1.pic_formwizard.Image = form_wizard_image
 
         'load music button sequences
-        music_image = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\music.gif")
-        music_image_hot = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\music_hot.jpg")
-        music_image_click = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\music_click.jpg")
+        music_image = System.Drawing.Image.FromFile(installFolder & "icons/music.gif")
+        music_image_hot = System.Drawing.Image.FromFile(installFolder & "icons/music_hot.jpg")
+        music_image_click = System.Drawing.Image.FromFile(installFolder & "icons/music_click.jpg")
 
         Form1.pic_music.Image = music_image
 
         'load weather button sequences
-        weather_image = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\weather.gif")
-        weather_image_hot = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\weather_hot.jpg")
-        weather_image_click = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\weather_click.jpg")
+        weather_image = System.Drawing.Image.FromFile(installFolder & "icons/weather.gif")
+        weather_image_hot = System.Drawing.Image.FromFile(installFolder & "icons/weather_hot.jpg")
+        weather_image_click = System.Drawing.Image.FromFile(installFolder & "icons/weather_click.jpg")
 
 
         Form1.pic_weather.Image = weather_image
 
         'load games button sequences
-        games_image = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\games.gif")
-        games_image_hot = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\games_hot.jpg")
-        games_image_click = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\games_click.jpg")
+        games_image = System.Drawing.Image.FromFile(installFolder & "icons/games.gif")
+        games_image_hot = System.Drawing.Image.FromFile(installFolder & "icons/games_hot.jpg")
+        games_image_click = System.Drawing.Image.FromFile(installFolder & "icons/games_click.jpg")
 
         Form1.pic_games.Image = games_image
 
         'load cd button sequences
-        cd_image = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\cd.gif")
-        cd_image_hot = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\cd_hot.jpg")
-        cd_image_click = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\cd_click.jpg")
+        cd_image = System.Drawing.Image.FromFile(installFolder & "icons/cd.gif")
+        cd_image_hot = System.Drawing.Image.FromFile(installFolder & "icons/cd_hot.jpg")
+        cd_image_click = System.Drawing.Image.FromFile(installFolder & "icons/cd_click.jpg")
 
         Form1.pic_mediaPlayer.Image = cd_image
 
         'load messenger button sequences
-        messenger_image = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\messenger.gif")
-        messenger_image_hot = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\messenger_hot.jpg")
-        messenger_image_click = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\messenger_click.jpg")
+        messenger_image = System.Drawing.Image.FromFile(installFolder & "icons/messenger.gif")
+        messenger_image_hot = System.Drawing.Image.FromFile(installFolder & "icons/messenger_hot.jpg")
+        messenger_image_click = System.Drawing.Image.FromFile(installFolder & "icons/messenger_click.jpg")
 
         Form1.pic_messenger.Image = messenger_image
 
         'load news button sequences
-        news_image = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\news.gif")
-        news_image_hot = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\news_hot.jpg")
-        news_image_click = System.Drawing.Image.FromFile("C:\Program Files\IXNEDEX Technologies\Security Browser\icons\news_click.jpg")
+        news_image = System.Drawing.Image.FromFile(installFolder & "icons/news.gif")
+        news_image_hot = System.Drawing.Image.FromFile(installFolder & "icons/news_hot.jpg")
+        news_image_click = System.Drawing.Image.FromFile(installFolder & "icons/news_click.jpg")
 
         Form1.pic_news.Image = news_image
     End Sub

@@ -11,6 +11,9 @@ Module Module1
 
     Friend frmSettings As Settings
 
+    ' The program's own folder (where SecurityBrowser.exe is): icons, favorites, precords.txt, temp.txt.
+    Friend ReadOnly installFolder As String = System.IO.Path.GetDirectoryName(GetType(Module1).Assembly.Location) & "/"
+
     Friend Function ConvertString(ByVal value As String)
         Dim x As Short, result As String
         Dim y As Char

@@ -45,7 +45,7 @@ Public Class Favorites
         ' Lines of the shortcut file are separated by a carriage return only.
         Dim shortcut As String = "BASEURL=" & browserURL2 & Chr(13) & "[INTERNETSHORTCUT]" & Chr(13) & "URL=" & browserURL2 & Chr(13)
         ' FileMode.Create replaces any existing favorite with the same name.
-        fs = New FileStream("C:\Program Files\Northwind Labs\Security Browser\favorites\" & txtbox_name.Text & ".url", FileMode.Create)
+        fs = New FileStream(installFolder & "favorites/" & txtbox_name.Text & ".url", FileMode.Create)
         Dim sw As StreamWriter
         sw = New StreamWriter(fs)
         sw.Write(shortcut)

@@ -15,7 +15,7 @@ Public Class ShowFavorites
 
         ' GetFileSystemEntries returns full paths of files and subfolders alike. Only entries
         ' whose path contains ".url" are listed.
-        Dim fList() As String = IO.Directory.GetFileSystemEntries("C:\Program Files\PelsaTra\Security Browser\favorites")
+        Dim fList() As String = IO.Directory.GetFileSystemEntries(installFolder & "favorites")
         Dim f As String
 
         Dim ff As Short
@@ -45,7 +45,7 @@ Public Class ShowFavorites
 
         If lb_favorites.SelectedItem Is Nothing Then Exit Sub
 
-        fs = New IO.FileStream("C:\Program Files\PelsaTra\Security Browser\favorites\" & lb_favorites.SelectedItem & ".url", IO.FileMode.Open)
+        fs = New IO.FileStream(installFolder & "favorites/" & lb_favorites.SelectedItem & ".url", IO.FileMode.Open)
         sr = New IO.StreamReader(fs)
         EndOfFile = sr.ReadLine()
         ' Late-bound comparison treats an empty line as equal to Nothing, so reading also stops at
@@ -98,7 +98,7 @@ Public Class ShowFavorites
 
         sItem = lb_favorites.SelectedItem
         ' After deleting, the list is cleared and reloaded so it matches the folder again.
-        System.IO.File.Delete("C:\Program Files\PelsaTra\Security Browser\favorites\" & sItem & ".url")
+        System.IO.File.Delete(installFolder & "favorites/" & sItem & ".url")
         lb_favorites.Items.Clear()
         ShowFavorites_Load(Nothing, Nothing)
     End Sub

@@ -38,7 +38,7 @@ Namespace galmelia
         
         Public Sub New()
             MyBase.New
-            Me.Url = "http://www.obbevik.example/Service1.asmx"
+            Me.Url = Global.SecurityBrowser.My.MySettings.Default.SecurityBrowser_galmelia_Service1
             ' A local service address gets Windows credentials automatically. They are marked as
             ' not explicitly set, so a later Url change can undo them.
             If (Me.IsLocalFileSystemWebService(Me.Url) = true) Then
