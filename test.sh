@@ -1,0 +1,20 @@
+#!/usr/bin/env bash
+# Builds everything and runs the tests: xunit under Mono, on Xvfb when there is no display, with
+# the web service stand-in running and a registry of their own. Ends with "N passed, N failed".
+set -e
+cd "$(dirname "$0")"
+dotnet build SecurityBrowser.slnx -c Release -nologo -v q >/dev/null
+export MONO_REGISTRY_PATH="$(mktemp -d)" HOME="$(mktemp -d)"
+if [ -z "$DISPLAY" ]; then
+  export DISPLAY=:98
+  Xvfb :98 -screen 0 1280x1024x24 >/dev/null 2>&1 &
+  trap 'kill $! 2>/dev/null' EXIT
+  sleep 1
+fi
+(echo >/dev/tcp/127.0.0.1/8731) 2>/dev/null || { mono stubs/Service/bin/Release/net48/ServiceStandIn.exe >/dev/null & sleep 1; }
+set +e
+mono tests/bin/Release/net48/SecurityBrowser.Tests.exe "$@" | tee /tmp/securitybrowser-tests.log
+status=${PIPESTATUS[0]}
+sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\).*/\1 \2 \3/p' /tmp/securitybrowser-tests.log | tail -n 1 |
+  { read total errors failed && echo "$((total - failed)) passed, $((failed + errors)) failed"; }
+exit $status

@@ -1,0 +1,112 @@
+Imports System.Threading
+Imports SecurityBrowser
+
+' Starts Security Browser as start.sh does (the installer stand-in's registry step, then the
+' application's own start on a UI thread of its own) and drives its window from the test's thread.
+Friend Class Browser
+    Implements IDisposable
+
+    Friend Const StartPage As String = "http://127.0.0.1:8731/start.htm"
+    Friend ReadOnly Form As Form1
+
+    ' A clean machine: no settings, no favorites or password records, no browser windows.
+    Friend Sub New(Optional ByVal settings As Dictionary(Of String, String) = Nothing)
+        Registry.LocalMachine.DeleteSubKeyTree("Software\PelsaTra", False)
+        Registry.CurrentUser.DeleteSubKeyTree("Software\Microsoft\Internet Explorer", False)
+        For Each name As String In {"precords.txt", "temp.txt"}
+            File.Delete(installFolder & name)
+        Next
+        If Directory.Exists(installFolder & "favorites") Then Directory.Delete(installFolder & "favorites", True)
+        PopupBlockerOn = False
+        BlockAllPopups = False
+        InstallStandIn.Install.Main(New String() {StartPage})
+        If settings IsNot Nothing Then
+            Dim key As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\PelsaTra\SecurityBrowser", True)
+            For Each setting In settings
+                key.SetValue(setting.Key, setting.Value)
+            Next
+            key.Close()
+        End If
+        frmform1 = Nothing
+        Dim ui As New Thread(Sub() Call (New Global.SecurityBrowser.My.MyApplication).Run(New String() {}))
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.IsBackground = True
+        ui.Start()
+        Dim waited As Integer
+        While frmform1 Is Nothing
+            Thread.Sleep(50)
+            waited += 50
+            If waited > 20000 Then Throw New TimeoutException("the window did not open")
+        End While
+        Form = frmform1
+    End Sub
+
+    ' The browser of the selected tab.
+    Friend ReadOnly Property Page As AxSHDocVw.AxWebBrowser
+        Get
+            Return Value(Function() CType(Form.TabStrip1.Controls(Form.selectedTab).Controls(0), AxSHDocVw.AxWebBrowser))
+        End Get
+    End Property
+
+    Friend Sub Run(ByVal action As MethodInvoker)
+        Form.Invoke(action)
+    End Sub
+
+    Friend Function Value(Of T)(ByVal read As Func(Of T)) As T
+        Return CType(Form.Invoke(read), T)
+    End Function
+
+    ' For what opens a modal dialog: the test goes on while the window waits for the answer.
+    Friend Sub Post(ByVal action As MethodInvoker)
+        Form.BeginInvoke(action)
+    End Sub
+
+    Friend Sub WaitFor(ByVal condition As Func(Of Boolean), ByVal what As String)
+        Dim waited As Integer
+        Do Until Value(condition)
+            Thread.Sleep(50)
+            waited += 50
+            If waited > 20000 Then Throw New TimeoutException("waited for " & what)
+        Loop
+    End Sub
+
+    ' Waits until the selected tab shows address with its page loaded.
+    Friend Sub WaitForPage(ByVal address As String)
+        WaitFor(Function() Page.LocationURL = address AndAlso Not Form.pic_stop.Enabled, address)
+    End Sub
+
+    Friend Function WaitForDialog(Of T As Form)() As T
+        Dim found As T = Nothing
+        WaitFor(Function()
+                    found = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                    Return found IsNot Nothing
+                End Function, GetType(T).Name)
+        Return found
+    End Function
+
+    ' Answers the message box on screen with the button of that text; gives back its message.
+    Friend Function Answer(ByVal button As String) As String
+        Dim box As Form = Nothing
+        WaitFor(Function()
+                    box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible)
+                    Return box IsNot Nothing
+                End Function, "a message box")
+        Return CStr(box.Invoke(Function()
+                                   Dim message As String = CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
+                                   box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = button).PerformClick()
+                                   Return message
+                               End Function))
+    End Function
+
+    Friend Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Run(Sub()
+                    For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                        open.Close()
+                    Next
+                End Sub)
+        Catch ex As ObjectDisposedException
+        End Try
+    End Sub
+
+End Class
