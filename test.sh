@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
 # Builds everything and runs the tests: xunit under Mono, on Xvfb when there is no display, with
 # the web service stand-in running and a registry of their own. Ends with "N passed, N failed".
+# Runner options go in XUNIT_ARGS (e.g. XUNIT_ARGS="-method NAME").
 set -e
 cd "$(dirname "$0")"
 dotnet build SecurityBrowser.slnx -c Release -nologo -v q >/dev/null
@@ -13,7 +14,7 @@ if [ -z "$DISPLAY" ]; then
 fi
 (echo >/dev/tcp/127.0.0.1/8731) 2>/dev/null || { mono stubs/Service/bin/Release/net48/ServiceStandIn.exe >/dev/null & sleep 1; }
 set +e
-mono tests/bin/Release/net48/SecurityBrowser.Tests.exe "$@" | tee /tmp/securitybrowser-tests.log
+mono tests/bin/Release/net48/SecurityBrowser.Tests.exe | tee /tmp/securitybrowser-tests.log
 status=${PIPESTATUS[0]}
 sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\).*/\1 \2 \3/p' /tmp/securitybrowser-tests.log | tail -n 1 |
   { read total errors failed && echo "$((total - failed)) passed, $((failed + errors)) failed"; }

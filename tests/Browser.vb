@@ -22,8 +22,10 @@ Friend Class Browser
         InstallStandIn.Install.Main(New String() {StartPage})
         If settings IsNot Nothing Then
             Dim key As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\PelsaTra\SecurityBrowser", True)
-            For Each setting In settings
-                key.SetValue(setting.Key, setting.Value)
+            ' A first run that is over has stamped the update check too.
+            If settings.ContainsKey("doonce") Then key.SetValue("ProductUpdateDate", Now)
+            For Each pair In settings
+                key.SetValue(pair.Key, pair.Value)
             Next
             key.Close()
         End If
@@ -75,13 +77,35 @@ Friend Class Browser
         WaitFor(Function() Page.LocationURL = address AndAlso Not Form.pic_stop.Enabled, address)
     End Sub
 
-    Friend Function WaitForDialog(Of T As Form)() As T
+    Friend Function WaitForDialog(Of T As Form)(Optional ByVal which As Func(Of T, Boolean) = Nothing) As T
         Dim found As T = Nothing
         WaitFor(Function()
-                    found = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                    found = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso (which Is Nothing OrElse which(f)))
                     Return found IsNot Nothing
                 End Function, GetType(T).Name)
         Return found
+    End Function
+
+    ' Clicks the control with the pointer, as a user does (at its middle, or at the point given).
+    Friend Sub Click(ByVal target As Control, Optional ByVal at As Drawing.Point = Nothing)
+        Dim place As Drawing.Point = Value(Function() target.PointToScreen(If(at.IsEmpty, New Drawing.Point(target.Width \ 2, target.Height \ 2), at)))
+        Diagnostics.Process.Start("xdotool", "mousemove " & place.X & " " & place.Y & " sleep 0.3 click 1").WaitForExit()
+        Thread.Sleep(300)
+    End Sub
+
+    Friend Sub ClickTab(ByVal index As Integer)
+        Click(Form.TabStrip1, Value(Function() Form.TabStrip1.GetTabRect(index).Location + New Drawing.Size(5, 5)))
+        WaitFor(Function() Form.TabStrip1.SelectedIndex = index, "tab " & index)
+    End Sub
+
+    Friend Sub Go(ByVal address As String)
+        Run(Sub() Form.cb_address.Text = address)
+        Run(Sub() Form.btn_go.PerformClick())
+        WaitForPage(address)
+    End Sub
+
+    Friend Shared Function Setting(ByVal name As String) As Object
+        Return Registry.LocalMachine.OpenSubKey("Software\PelsaTra\SecurityBrowser").GetValue(name)
     End Function
 
     ' Answers the message box on screen with the button of that text; gives back its message.
@@ -99,13 +123,14 @@ Friend Class Browser
     End Function
 
     Friend Sub Dispose() Implements IDisposable.Dispose
+        If Form.IsDisposed Then Return
         Try
             Run(Sub()
                     For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
                         open.Close()
                     Next
                 End Sub)
-        Catch ex As ObjectDisposedException
+        Catch ex As InvalidOperationException
         End Try
     End Sub
 

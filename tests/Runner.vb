@@ -4,10 +4,13 @@ Imports System.Reflection
 ' lets Security Browser's Form1_Load see a command line without any, as a user's start has.
 Module Runner
 
+    ' More runner options (such as -method NAME) come in the variable XUNIT_ARGS.
     Function Main() As Integer
         Dim folder As String = AppDomain.CurrentDomain.BaseDirectory
         Dim console As Assembly = Assembly.LoadFrom(Path.Combine(folder, "xunit.console.exe"))
-        Return CInt(console.EntryPoint.Invoke(Nothing, New Object() {New String() {Assembly.GetExecutingAssembly().Location, "-noshadow", "-noappdomain", "-parallel", "none"}}))
+        Dim options As New List(Of String) From {Assembly.GetExecutingAssembly().Location, "-noshadow", "-noappdomain", "-parallel", "none"}
+        options.AddRange((Environment.GetEnvironmentVariable("XUNIT_ARGS") & "").Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries))
+        Return CInt(console.EntryPoint.Invoke(Nothing, New Object() {options.ToArray()}))
     End Function
 
 End Module

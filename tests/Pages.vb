@@ -1,0 +1,52 @@
+Imports System.Net
+Imports System.Text
+Imports System.Threading
+
+' Pages the tests make, served on this machine (a domain of their own, as the wizards need).
+Friend Module Pages
+
+    Friend Const Site As String = "http://127.0.0.1:8732/"
+    Private ReadOnly served As New Dictionary(Of String, String)
+    Friend ReadOnly Requested As New List(Of String)
+    ' A page named here is answered only after this many milliseconds.
+    Friend ReadOnly Slow As New Dictionary(Of String, Integer)
+    Private listener As HttpListener
+
+    ' Serves html at Site & name and gives back its address.
+    Friend Function Serve(ByVal name As String, ByVal html As String) As String
+        SyncLock served
+            served(name) = html
+            If listener Is Nothing Then
+                listener = New HttpListener()
+                listener.Prefixes.Add(Site)
+                listener.Start()
+                Dim server As New Thread(AddressOf Answer)
+                server.IsBackground = True
+                server.Start()
+            End If
+        End SyncLock
+        Return Site & name
+    End Function
+
+    Private Sub Answer()
+        Do
+            Dim context As HttpListenerContext = listener.GetContext()
+            Dim name As String = context.Request.Url.AbsolutePath.TrimStart("/"c)
+            Dim html As String = Nothing, delay As Integer
+            SyncLock served
+                Requested.Add(name)
+                served.TryGetValue(name, html)
+                Slow.TryGetValue(name, delay)
+            End SyncLock
+            Thread.Sleep(delay)
+            If html Is Nothing Then
+                context.Response.StatusCode = 404
+            Else
+                Dim bytes() As Byte = Encoding.UTF8.GetBytes(html)
+                context.Response.OutputStream.Write(bytes, 0, bytes.Length)
+            End If
+            context.Response.Close()
+        Loop
+    End Sub
+
+End Module
