@@ -87,9 +87,9 @@ Friend Class Browser
     End Function
 
     ' Clicks the control with the pointer, as a user does (at its middle, or at the point given).
-    Friend Sub Click(ByVal target As Control, Optional ByVal at As Drawing.Point = Nothing)
+    Friend Sub Click(ByVal target As Control, Optional ByVal at As Drawing.Point = Nothing, Optional ByVal times As Integer = 1)
         Dim place As Drawing.Point = Value(Function() target.PointToScreen(If(at.IsEmpty, New Drawing.Point(target.Width \ 2, target.Height \ 2), at)))
-        Diagnostics.Process.Start("xdotool", "mousemove " & place.X & " " & place.Y & " sleep 0.3 click 1").WaitForExit()
+        Diagnostics.Process.Start("xdotool", "mousemove " & place.X & " " & place.Y & " sleep 0.3 click --repeat " & times & " 1").WaitForExit()
         Thread.Sleep(300)
     End Sub
 
