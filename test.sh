@@ -14,8 +14,10 @@ if [ -z "$DISPLAY" ]; then
 fi
 (echo >/dev/tcp/127.0.0.1/8731) 2>/dev/null || { mono stubs/Service/bin/Release/net48/ServiceStandIn.exe >/dev/null & sleep 1; }
 set +e
+# The result is read from xunit's summary: Mono's WinForms may fail in a finalizer as the process ends.
 mono tests/bin/Release/net48/SecurityBrowser.Tests.exe | tee /tmp/securitybrowser-tests.log
-status=${PIPESTATUS[0]}
-sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\).*/\1 \2 \3/p' /tmp/securitybrowser-tests.log | tail -n 1 |
-  { read total errors failed && echo "$((total - failed)) passed, $((failed + errors)) failed"; }
-exit $status
+summary=$(sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\).*/\1 \2 \3/p' /tmp/securitybrowser-tests.log | tail -n 1)
+[ -n "$summary" ] || { echo "0 passed, 1 failed"; exit 1; }
+read total errors failed <<<"$summary"
+echo "$((total - failed)) passed, $((failed + errors)) failed"
+[ "$((failed + errors))" = 0 ]

@@ -31,7 +31,6 @@ Partial Public Class EditNewPassword
     End Sub
 
     Private Sub btn_cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_cancel.Click
-        Me.Dispose()
         Me.Close()
     End Sub
 
@@ -74,7 +73,6 @@ Partial Public Class EditNewPassword
             End If
 
 
-            Me.Dispose()
             Me.Close()
 
         End If

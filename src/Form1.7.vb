@@ -407,7 +407,9 @@ Partial Public Class Form1
                 Exit Sub
             End If
         ElseIf ArrayPointers.Length = 1 Then
-            LoginPassword(usernames(ArrayPointers(0)), passwords(ArrayPointers(0)))
+            ' The arrays hold a record's lines in file order (url, name, username, password), so the
+            ' username is in passwords and the password in locationnames, as the results below use them.
+            LoginPassword(passwords(ArrayPointers(0)), locationnames(ArrayPointers(0)))
             Exit Sub
         Else
             Dim dialogue As New ChoosePassword

@@ -593,7 +593,6 @@ Partial Class Settings
         '
         'btn_edit
         '
-        Me.btn_edit.Enabled = False
         Me.btn_edit.Location = New System.Drawing.Point(12, 272)
         Me.btn_edit.Name = "btn_edit"
         Me.btn_edit.Size = New System.Drawing.Size(76, 24)
@@ -603,7 +602,6 @@ Partial Class Settings
         '
         'btn_login
         '
-        Me.btn_login.Enabled = False
         Me.btn_login.Location = New System.Drawing.Point(100, 272)
         Me.btn_login.Name = "btn_login"
         Me.btn_login.Size = New System.Drawing.Size(76, 24)

@@ -80,19 +80,17 @@ Public Class Settings
         Me.Close()
     End Sub
 
-    Private Sub lv_records_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lv_records.SelectedIndexChanged
-        btn_edit.Enabled = (lv_records.SelectedIndices.Count > 0)
-        btn_login.Enabled = (lv_records.SelectedIndices.Count > 0)
-    End Sub
-
     Private Sub btn_edit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_edit.Click
+        If lv_records.SelectedItems.Count = 0 Then Exit Sub
         Call (New EditNewPassword).EditPassword(lv_records.SelectedItems(0))
     End Sub
 
     ' EditNewPassword's Save puts the edited record here and precords.txt is written anew, in the
     ' order and encoding btn_save_Click appends a record.
     Friend Sub replaceRecord(ByVal item As ListViewItem)
-        lv_records.Items(lv_records.SelectedIndices(0)) = item
+        For x = 0 To 3
+            lv_records.SelectedItems(0).SubItems(x).Text = item.SubItems(x).Text
+        Next
         Dim fs As New FileStream(installFolder & "precords.txt", FileMode.Create)
         Dim sw As New StreamWriter(fs)
         For Each record As ListViewItem In lv_records.Items
@@ -106,6 +104,7 @@ Public Class Settings
     End Sub
 
     Private Sub btn_login_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_login.Click
+        If lv_records.SelectedItems.Count = 0 Then Exit Sub
         Dim entry As ListViewItem = lv_records.SelectedItems(0)
         Dim browser As Form1 = IIf(Me.Owner Is Nothing, frmform1, Me.Owner)
         browser.GoWebsiteLogin(entry.SubItems(1).Text, entry.SubItems(2).Text, entry.SubItems(3).Text)

@@ -126,8 +126,8 @@ Friend Class Browser
         If Form.IsDisposed Then Return
         Try
             Run(Sub()
-                    For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                        open.Close()
+                    For Each open As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) Not f.InvokeRequired).ToList()
+                        open.Dispose()
                     Next
                 End Sub)
         Catch ex As InvalidOperationException

@@ -6,6 +6,8 @@ Imports System.Threading
 Friend Module Pages
 
     Friend Const Site As String = "http://127.0.0.1:8732/"
+    ' The same pages under a second name: another domain to the browser.
+    Friend Const OtherSite As String = "http://127.0.0.2:8732/"
     Private ReadOnly served As New Dictionary(Of String, String)
     Friend ReadOnly Requested As New List(Of String)
     ' A page named here is answered only after this many milliseconds.
@@ -18,7 +20,7 @@ Friend Module Pages
             served(name) = html
             If listener Is Nothing Then
                 listener = New HttpListener()
-                listener.Prefixes.Add(Site)
+                listener.Prefixes.Add("http://*:8732/")
                 listener.Start()
                 Dim server As New Thread(AddressOf Answer)
                 server.IsBackground = True
