@@ -41,6 +41,12 @@ Friend Class Browser
             If waited > 20000 Then Throw New TimeoutException("the window did not open")
         End While
         Form = frmform1
+        ' The window asks the web service for the search template, the help address and the version
+        ' as it loads; a user's first click comes after the answers.
+        For Each answer As String In {"searchString", "helpFile", "ProductVer"}
+            Dim field As Reflection.FieldInfo = GetType(Form1).GetField(answer, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            WaitFor(Function() field.GetValue(Form) IsNot Nothing, answer)
+        Next
     End Sub
 
     ' The browser of the selected tab.
@@ -68,7 +74,7 @@ Friend Class Browser
         Do Until Value(condition)
             Thread.Sleep(50)
             waited += 50
-            If waited > 20000 Then Throw New TimeoutException("waited for " & what)
+            If waited > 30000 Then Throw New TimeoutException("waited for " & what)
         Loop
     End Sub
 
@@ -89,7 +95,7 @@ Friend Class Browser
     ' Clicks the control with the pointer, as a user does (at its middle, or at the point given).
     Friend Sub Click(ByVal target As Control, Optional ByVal at As Drawing.Point = Nothing, Optional ByVal times As Integer = 1)
         Dim place As Drawing.Point = Value(Function() target.PointToScreen(If(at.IsEmpty, New Drawing.Point(target.Width \ 2, target.Height \ 2), at)))
-        Diagnostics.Process.Start("xdotool", "mousemove " & place.X & " " & place.Y & " sleep 0.3 click --repeat " & times & " 1").WaitForExit()
+        Diagnostics.Process.Start("xdotool", "mousemove " & place.X & " " & place.Y & " sleep 0.5 click --repeat " & times & " --delay 150 1").WaitForExit()
         Thread.Sleep(300)
     End Sub
 

@@ -33,22 +33,28 @@ Friend Module Pages
     Private Sub Answer()
         Do
             Dim context As HttpListenerContext = listener.GetContext()
-            Dim name As String = context.Request.Url.AbsolutePath.TrimStart("/"c)
-            Dim html As String = Nothing, delay As Integer
-            SyncLock served
-                Requested.Add(name)
-                served.TryGetValue(name, html)
-                Slow.TryGetValue(name, delay)
-            End SyncLock
-            Thread.Sleep(delay)
-            If html Is Nothing Then
-                context.Response.StatusCode = 404
-            Else
-                Dim bytes() As Byte = Encoding.UTF8.GetBytes(html)
-                context.Response.OutputStream.Write(bytes, 0, bytes.Length)
-            End If
-            context.Response.Close()
+            Dim responder As New Thread(Sub() Respond(context))
+            responder.IsBackground = True
+            responder.Start()
         Loop
+    End Sub
+
+    Private Sub Respond(ByVal context As HttpListenerContext)
+        Dim name As String = context.Request.Url.AbsolutePath.TrimStart("/"c)
+        Dim html As String = Nothing, delay As Integer
+        SyncLock served
+            Requested.Add(name)
+            served.TryGetValue(name, html)
+            Slow.TryGetValue(name, delay)
+        End SyncLock
+        Thread.Sleep(delay)
+        If html Is Nothing Then
+            context.Response.StatusCode = 404
+        Else
+            Dim bytes() As Byte = Encoding.UTF8.GetBytes(html)
+            context.Response.OutputStream.Write(bytes, 0, bytes.Length)
+        End If
+        context.Response.Close()
     End Sub
 
 End Module

@@ -292,8 +292,10 @@ Namespace AxSHDocVw
             loading = True
             RaiseEvent DownloadBegin(Me, EventArgs.Empty)
             RaiseEvent StatusTextChange(Me, New DWebBrowserEvents2_StatusTextChangeEvent("Opening " & address))
-            ThreadPool.QueueUserWorkItem(
-                Sub(state)
+            ' A thread of its own: a slow server must not hold up the thread pool the program's own
+            ' calls complete on.
+            Dim loader As New Thread(
+                Sub()
                     Dim url As String = address, html As String = Nothing, failure As String = Nothing
                     Try
                         Dim where As Uri = MakeUri(address)
@@ -307,6 +309,8 @@ Namespace AxSHDocVw
                     Catch ex As Exception
                     End Try
                 End Sub)
+            loader.IsBackground = True
+            loader.Start()
         End Sub
 
         Private Shared Function MakeUri(ByVal address As String) As Uri
@@ -320,9 +324,12 @@ Namespace AxSHDocVw
         Private Shared Function Fetch(ByVal where As Uri) As String
             If where.Scheme = "about" Then Return "<html><head><title></title></head><body></body></html>"
             If where.IsFile Then Return File.ReadAllText(where.LocalPath)
-            Using client As New WebClient()
-                client.Encoding = System.Text.Encoding.UTF8
-                Return client.DownloadString(where)
+            ' A connection of its own for each page, and a time limit, as IE gives up on a silent server.
+            Dim request As HttpWebRequest = CType(WebRequest.Create(where), HttpWebRequest)
+            request.KeepAlive = False
+            request.Timeout = 20000
+            Using response As WebResponse = request.GetResponse(), reader As New StreamReader(response.GetResponseStream(), System.Text.Encoding.UTF8)
+                Return reader.ReadToEnd()
             End Using
         End Function
 

@@ -22,19 +22,23 @@ Module Service
         Console.WriteLine("service stand-in listening at " & values("Address"))
         Do
             Dim context As HttpListenerContext = listener.GetContext()
-            Try
-                Answer(context, values, folder)
-            Catch ex As Exception
-                Console.WriteLine(context.Request.Url.ToString() & ": " & ex.Message)
-                context.Response.StatusCode = 500
-            End Try
-            context.Response.Close()
+            Threading.ThreadPool.QueueUserWorkItem(
+                Sub(state)
+                    Try
+                        Answer(context, values, folder)
+                    Catch ex As Exception
+                        Console.WriteLine(context.Request.Url.ToString() & ": " & ex.Message)
+                        context.Response.StatusCode = 500
+                    End Try
+                    context.Response.Close()
+                End Sub)
         Loop
     End Sub
 
     Private Sub Answer(ByVal context As HttpListenerContext, ByVal values As Dictionary(Of String, String), ByVal folder As String)
         Dim request As HttpListenerRequest = context.Request
         Dim body As String
+        context.Response.KeepAlive = False
         context.Response.ContentType = "text/html; charset=utf-8"
         If request.HttpMethod = "POST" Then
             ' SOAPAction: "http://tempuri.org/obbevik/Service1/<operation>"
