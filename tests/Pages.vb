@@ -33,9 +33,7 @@ Friend Module Pages
     Private Sub Answer()
         Do
             Dim context As HttpListenerContext = listener.GetContext()
-            Dim responder As New Thread(Sub() Respond(context))
-            responder.IsBackground = True
-            responder.Start()
+            ThreadPool.QueueUserWorkItem(Sub(state) Respond(context))
         Loop
     End Sub
 

@@ -292,10 +292,8 @@ Namespace AxSHDocVw
             loading = True
             RaiseEvent DownloadBegin(Me, EventArgs.Empty)
             RaiseEvent StatusTextChange(Me, New DWebBrowserEvents2_StatusTextChangeEvent("Opening " & address))
-            ' A thread of its own: a slow server must not hold up the thread pool the program's own
-            ' calls complete on.
-            Dim loader As New Thread(
-                Sub()
+            ThreadPool.QueueUserWorkItem(
+                Sub(state)
                     Dim url As String = address, html As String = Nothing, failure As String = Nothing
                     Try
                         Dim where As Uri = MakeUri(address)
@@ -309,8 +307,6 @@ Namespace AxSHDocVw
                     Catch ex As Exception
                     End Try
                 End Sub)
-            loader.IsBackground = True
-            loader.Start()
         End Sub
 
         Private Shared Function MakeUri(ByVal address As String) As Uri
