@@ -208,15 +208,13 @@ Implements IMessageFilter
     End Sub
 
     Private Sub GetSearchStringCallBackMethod(ByVal res As System.IAsyncResult)
-        ' ar is the IAsyncResult returned by BeginGetSearchString, the same object passed in as
-        ' res.
-        searchString = ws.EndGetSearchString(ar)
+        searchString = ws.EndGetSearchString(res)
     End Sub
     Private Sub GetHelpFileCallBackMethod(ByVal res As System.IAsyncResult)
-        helpFile = ws.EndGethelpURL(ar2)
+        helpFile = ws.EndGethelpURL(res)
     End Sub
     Private Sub GetProductVerCallBackMethod(ByVal res As System.IAsyncResult)
-        ProductVer = ws.EndGetProductVersion(ar3)
+        ProductVer = ws.EndGetProductVersion(res)
 
         keyValue = "Software\PelsaTra\SecurityBrowser"
         regVersion = Registry.LocalMachine.OpenSubKey(keyValue, True)

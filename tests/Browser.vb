@@ -30,7 +30,12 @@ Friend Class Browser
             key.Close()
         End If
         frmform1 = Nothing
-        Dim ui As New Thread(Sub() Call (New Global.SecurityBrowser.My.MyApplication).Run(New String() {}))
+        Dim ui As New Thread(Sub()
+                                 Call (New Global.SecurityBrowser.My.MyApplication).Run(New String() {})
+                                 ' Mono hands a web service reply to the thread that asked for it, so the
+                                 ' thread goes on taking messages after its window is gone.
+                                 Application.Run()
+                             End Sub)
         ui.SetApartmentState(ApartmentState.STA)
         ui.IsBackground = True
         ui.Start()
