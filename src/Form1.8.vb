@@ -298,14 +298,19 @@ Partial Public Class Form1
         cust.ShowDialog()
     End Sub
 
+    ' Set once UserClosing has let the window close, so the close it starts asks nothing more.
+    Private closeAsked As Boolean
+
     Private Sub UserClosing()
         ' The setting is held as the string "True". Any other value, including empty, asks for
         ' confirmation.
         If Go1HomePage = "True" Then
+            closeAsked = True
             Me.Close()
         Else
             response = MsgBox("Are you sure you want to close Security Browser?", MsgBoxStyle.YesNo)
             If response = vbYes Then ' User chose Yes.
+                closeAsked = True
                 Me.Close()
             Else
             End If
@@ -313,6 +318,12 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' A user's close from the title bar follows UserClosing's rule, after this event.
+        If e.CloseReason = CloseReason.UserClosing And Not closeAsked Then
+            e.Cancel = True
+            BeginInvoke(New MethodInvoker(AddressOf UserClosing))
+            Exit Sub
+        End If
         ' Disposing TabStrip1 also disposes its tab pages and their browsers. browser2 is only the
         ' current tab's browser.
         ws.Dispose()

@@ -14,6 +14,10 @@ Public Class BrowsingTests
             Assert.Equal({Help, Update}, {Browser.Setting("ad1"), Browser.Setting("ad2")})
             browser.Go(Update)
             Assert.Equal({Help, Update}, browser.Value(Function() browser.Form.cb_address.Items.Cast(Of String)().ToArray()))
+            ' A pick from the address history with the mouse goes there.
+            browser.Click(browser.Form.cb_address, browser.Value(Function() New Drawing.Point(browser.Form.cb_address.Width - 8, browser.Form.cb_address.Height \ 2)))
+            browser.Click(browser.Form.cb_address, browser.Value(Function() New Drawing.Point(50, browser.Form.cb_address.Height + browser.Form.cb_address.ItemHeight \ 2 + 3)))
+            browser.WaitForPage(Help)
         End Using
     End Sub
 
@@ -41,6 +45,10 @@ Public Class BrowsingTests
             Assert.Contains("You searched for: blue tulips", browser.Value(Function() browser.Page.Controls(0).Text))
             Assert.Equal({"blue tulips", "roses"}, {Browser.Setting("sh1"), Browser.Setting("sh2")})
             Assert.Equal({"blue tulips", "roses"}, browser.Value(Function() browser.Form.cb_search.Items.Cast(Of String)().ToArray()))
+            ' A pick from the kept terms with the mouse searches for it.
+            browser.Click(browser.Form.cb_search, browser.Value(Function() New Drawing.Point(browser.Form.cb_search.Width - 8, browser.Form.cb_search.Height \ 2)))
+            browser.Click(browser.Form.cb_search, browser.Value(Function() New Drawing.Point(50, browser.Form.cb_search.Height + browser.Form.cb_search.ItemHeight * 3 \ 2 + 3)))
+            browser.WaitForPage("http://127.0.0.1:8731/search?keywords=roses")
         End Using
     End Sub
 
@@ -61,6 +69,14 @@ Public Class BrowsingTests
             browser.Run(Sub() browser.Form.ForwardToolStripMenuItem.PerformClick())
             browser.WaitForPage(counter)
             Assert.False(browser.Value(Function() browser.Form.pic_forward.Enabled))
+            ' Back to a page of the address history is no fresh navigation: Forward still comes here.
+            browser.Go(Help)
+            browser.Click(browser.Form.pic_back)
+            browser.WaitForPage(counter)
+            browser.Run(Sub() browser.Form.ForwardToolStripMenuItem.PerformClick())
+            browser.WaitForPage(Help)
+            browser.Click(browser.Form.pic_back)
+            browser.WaitForPage(counter)
 
             Pages.Serve("counter.htm", "<html><body>second</body></html>")
             browser.Click(browser.Form.pic_refresh)
@@ -91,6 +107,8 @@ Public Class BrowsingTests
             browser.WaitFor(Function() browser.Form.TabStrip1.Controls.Count = 2, "a second tab")
             browser.WaitForPage(Browser.StartPage)
             Assert.False(browser.Value(Function() browser.Form.pic_back.Enabled))
+            ' The new tab's page fills its browser, not one line of it.
+            Assert.Equal(browser.Value(Function() browser.Form.TabStrip1.Controls(1).Controls(0).Height), browser.Value(Function() browser.Form.TabStrip1.Controls(1).Controls(0).Controls(0).Height))
             browser.ClickTab(0)
             Assert.Equal(longTitle, browser.Value(Function() browser.Form.cb_address.Text))
             Assert.True(browser.Value(Function() browser.Form.pic_back.Enabled))
@@ -104,7 +122,7 @@ Public Class BrowsingTests
 
     <Fact>
     Public Sub Start_OpensEachStartPageInATabOfItsOwn()
-        Using browser As New Browser(New Dictionary(Of String, String) From {{"doonce", "1"}, {"StartPage1", Browser.StartPage}, {"StartPage2", Help}, {"StartPage4", Update}})
+        Using browser As New Browser(New Dictionary(Of String, String) From {{"doonce", "1"}, {"StartPage1", Browser.StartPage}, {"StartPage2", Help}, {"StartPage4", Update}, {"ad1", Update}, {"ad2", Help}})
             browser.WaitFor(Function() browser.Form.TabStrip1.Controls.Count = 3, "three tabs")
             browser.WaitFor(Function() browser.Form.TabStrip1.Controls.Cast(Of Control)().Select(Function(tab) CType(tab.Controls(0), AxSHDocVw.AxWebBrowser).LocationURL).SequenceEqual({Browser.StartPage, Help, Update}), "the start pages")
         End Using
@@ -216,6 +234,10 @@ Public Class BrowsingTests
         Using browser As New Browser()
             browser.WaitForPage(Browser.StartPage)
             browser.Post(Sub() browser.Form.ExitToolStripMenuItem.PerformClick())
+            Assert.Equal("Are you sure you want to close Security Browser?", browser.Answer("No"))
+            Assert.True(browser.Value(Function() browser.Form.Visible))
+            ' A close from the title bar asks the same.
+            browser.Post(Sub() browser.Form.Close())
             Assert.Equal("Are you sure you want to close Security Browser?", browser.Answer("No"))
             Assert.True(browser.Value(Function() browser.Form.Visible))
             browser.Post(Sub() browser.Form.ExitToolStripMenuItem.PerformClick())

@@ -273,6 +273,12 @@ Namespace AxSHDocVw
             view.ScrollToCaret()
         End Sub
 
+        ' Mono skips the layout of a hidden browser, so the view is laid out again when shown.
+        Protected Overrides Sub OnVisibleChanged(ByVal e As EventArgs)
+            PerformLayout()
+            MyBase.OnVisibleChanged(e)
+        End Sub
+
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)
             If disposing Then poster.Dispose()
             MyBase.Dispose(disposing)
