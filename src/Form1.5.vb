@@ -214,6 +214,11 @@ Implements IMessageFilter
         helpFile = ws.EndGethelpURL(res)
     End Sub
     Private Sub GetProductVerCallBackMethod(ByVal res As System.IAsyncResult)
+        ' The reply can come on the web service's thread; the prompt is shown on the window's own.
+        If Me.InvokeRequired Then
+            Me.Invoke(New AsyncCallback(AddressOf GetProductVerCallBackMethod), res)
+            Exit Sub
+        End If
         ProductVer = ws.EndGetProductVersion(res)
 
         keyValue = "Software\PelsaTra\SecurityBrowser"
@@ -239,7 +244,7 @@ Implements IMessageFilter
         End If
     End Sub
     Public Sub GoFavorite(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        objCurMenuItem = CType(sender, MenuItem)
+        objCurMenuItem = CType(sender, ToolStripMenuItem)
         menuitem = objCurMenuItem.Text
         ' The menu item text must match the favorite's file name without the ".url" extension, or
         ' the file cannot be opened.
@@ -261,6 +266,16 @@ Implements IMessageFilter
         browser2.Navigate2(favoritesURL)
         fs.Close()
         sr.Close()
+    End Sub
+
+    ' The Favorites menu lists the favorites below "Add to Favorites", read again each time it opens.
+    Private Sub FavoritesToolStripMenuItem_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles FavoritesToolStripMenuItem.DropDownOpening
+        While FavoritesToolStripMenuItem.DropDownItems.Count > 1
+            FavoritesToolStripMenuItem.DropDownItems.RemoveAt(1)
+        End While
+        For Each f As String In Directory.GetFiles(installFolder & "favorites", "*.url")
+            FavoritesToolStripMenuItem.DropDownItems.Add(New ToolStripMenuItem(Path.GetFileNameWithoutExtension(f), Nothing, AddressOf GoFavorite))
+        Next
     End Sub
     Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Me.CreateGraphics().DrawLine(Pens.Black, 0, StatusStrip1.Top, Me.Width, StatusStrip1.Top)

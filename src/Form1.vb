@@ -37,7 +37,7 @@ Partial Public Class Form1
     ''' </summary>
     Private fs As FileStream
     Private sr As StreamReader
-    Dim objCurMenuItem As MenuItem
+    Dim objCurMenuItem As ToolStripMenuItem
     Dim menuitem As String
     ''' <summary>
     ''' Declared without a type, so this is an Object and its uses are late-bound.

@@ -179,7 +179,7 @@ Public Class BrowsingTests
         Using browser As New Browser()
             browser.WaitForPage(Browser.StartPage)
             browser.Post(Sub() browser.Form.SourceToolStripMenuItem.PerformClick())
-            Assert.Equal("Can not find outlook Express.", browser.Answer("OK"))
+            Assert.Equal("Can not find Notepad.", browser.Answer("OK"))
             Assert.Equal(IO.File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "stubs", "Service", "pages", "start.htm")), IO.File.ReadAllText(installFolder & "temp.txt"))
         End Using
     End Sub
@@ -205,7 +205,7 @@ Public Class BrowsingTests
             browser.WaitForPage(Help)
             browser.Post(Sub() browser.Form.AboutToolStripMenuItem.PerformClick())
             Dim about As About = browser.WaitForDialog(Of About)()
-            Assert.StartsWith("Version ", about.Invoke(Function() about.lbl_version.Text))
+            Assert.Matches("^Version [0-9.]+$", about.Invoke(Function() about.lbl_version.Text))
             about.Invoke(Sub() about.btn_ok.PerformClick())
         End Using
     End Sub

@@ -17,6 +17,12 @@ Public Class FavoritesTests
             Next
             Assert.Equal({"News Today.url"}, Directory.GetFiles(installFolder & "favorites").Select(Function(f) Path.GetFileName(f)).ToArray())
             Assert.Equal("BASEURL=" & news & vbCr & "[INTERNETSHORTCUT]" & vbCr & "URL=" & news & vbCr, File.ReadAllText(installFolder & "favorites/News Today.url"))
+            ' The Favorites menu lists it when opened; choosing it opens it in the selected tab.
+            browser.Go("http://127.0.0.1:8731/help.htm")
+            browser.Click(browser.Form.MenuStrip1, browser.Value(Function() browser.Form.FavoritesToolStripMenuItem.Bounds.Location + New Drawing.Size(10, 5)))
+            Assert.Equal({"Add to Favorites", "News Today"}, browser.Value(Function() browser.Form.FavoritesToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem)().Select(Function(item) item.Text).ToArray()))
+            browser.Click(browser.Value(Function() browser.Form.FavoritesToolStripMenuItem.DropDown), browser.Value(Function() browser.Form.FavoritesToolStripMenuItem.DropDownItems(1).Bounds.Location + New Drawing.Size(10, 5)))
+            browser.WaitForPage(news)
         End Using
     End Sub
 
