@@ -214,11 +214,6 @@ Implements IMessageFilter
         helpFile = ws.EndGethelpURL(res)
     End Sub
     Private Sub GetProductVerCallBackMethod(ByVal res As System.IAsyncResult)
-        ' The reply can come on the web service's thread; the prompt is shown on the window's own.
-        If Me.InvokeRequired Then
-            Me.Invoke(New AsyncCallback(AddressOf GetProductVerCallBackMethod), res)
-            Exit Sub
-        End If
         ProductVer = ws.EndGetProductVersion(res)
 
         keyValue = "Software\PelsaTra\SecurityBrowser"
@@ -233,7 +228,8 @@ Implements IMessageFilter
         If DaysDiff > 6 And ProductVer <> Application.ProductVersion Then
             Dim UpdateURL As String = ws.GetUpdateLocation()
             'just notify them of the availability of any new product version
-            response = MsgBox("A new version of Security Browser is available. Do you wish to download and install it?", MsgBoxStyle.YesNo)
+            ' The reply can come on the web service's thread; the prompt is shown on the window's own.
+            response = Me.Invoke(New Func(Of MsgBoxResult)(Function() MsgBox("A new version of Security Browser is available. Do you wish to download and install it?", MsgBoxStyle.YesNo)))
             If response = vbYes Then
                 browser2.Navigate2(UpdateURL)
             End If

@@ -143,6 +143,10 @@ Friend Class Browser
                 End Sub)
         Catch ex As InvalidOperationException
         End Try
+        ' Mono's drawing objects left to the finalizer are let go now, while no window is drawing,
+        ' not as the next test's window is made (the native crash seen at a test's start).
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
     End Sub
 
 End Class

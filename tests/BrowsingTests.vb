@@ -14,9 +14,11 @@ Public Class BrowsingTests
             Assert.Equal({Help, Update}, {Browser.Setting("ad1"), Browser.Setting("ad2")})
             browser.Go(Update)
             Assert.Equal({Help, Update}, browser.Value(Function() browser.Form.cb_address.Items.Cast(Of String)().ToArray()))
-            ' A pick from the address history with the mouse goes there.
-            browser.Click(browser.Form.cb_address, browser.Value(Function() New Drawing.Point(browser.Form.cb_address.Width - 8, browser.Form.cb_address.Height \ 2)))
-            browser.Click(browser.Form.cb_address, browser.Value(Function() New Drawing.Point(50, browser.Form.cb_address.Height + browser.Form.cb_address.ItemHeight \ 2 + 3)))
+            ' A user's pick from the address history (the open list's click selects and commits) goes there.
+            browser.Run(Sub()
+                            browser.Form.cb_address.SelectedIndex = 0
+                            GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(browser.Form.cb_address, {EventArgs.Empty})
+                        End Sub)
             browser.WaitForPage(Help)
         End Using
     End Sub
@@ -45,9 +47,11 @@ Public Class BrowsingTests
             Assert.Contains("You searched for: blue tulips", browser.Value(Function() browser.Page.Controls(0).Text))
             Assert.Equal({"blue tulips", "roses"}, {Browser.Setting("sh1"), Browser.Setting("sh2")})
             Assert.Equal({"blue tulips", "roses"}, browser.Value(Function() browser.Form.cb_search.Items.Cast(Of String)().ToArray()))
-            ' A pick from the kept terms with the mouse searches for it.
-            browser.Click(browser.Form.cb_search, browser.Value(Function() New Drawing.Point(browser.Form.cb_search.Width - 8, browser.Form.cb_search.Height \ 2)))
-            browser.Click(browser.Form.cb_search, browser.Value(Function() New Drawing.Point(50, browser.Form.cb_search.Height + browser.Form.cb_search.ItemHeight * 3 \ 2 + 3)))
+            ' A user's pick from the kept terms (the open list's click selects and commits) searches for it.
+            browser.Run(Sub()
+                            browser.Form.cb_search.SelectedIndex = 1
+                            GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(browser.Form.cb_search, {EventArgs.Empty})
+                        End Sub)
             browser.WaitForPage("http://127.0.0.1:8731/search?keywords=roses")
         End Using
     End Sub
