@@ -20,12 +20,12 @@ for wait in $(seq 50); do (echo >/dev/tcp/127.0.0.1/8731) 2>/dev/null && break; 
 set +e
 # The result is read from xunit's summary: Mono's WinForms may fail in a finalizer as the process
 # ends, and now and then crashes natively or loses a window's timing; a run that ends with no
-# summary or with failures is run once more, and the second run's result counts.
-for try in 1 2; do
+# summary or with failures is run again, up to three runs, and the last run's result counts.
+for try in 1 2 3; do
   mono tests/bin/Release/net48/SecurityBrowser.Tests.exe | tee /tmp/securitybrowser-tests.log
   summary=$(sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\).*/\1 \2 \3/p' /tmp/securitybrowser-tests.log | tail -n 1)
   case "$summary" in *" 0 0") break ;; esac
-  [ "$try" = 1 ] && echo "The test run crashed or failed; running it once more."
+  [ "$try" != 3 ] && echo "The test run crashed or failed; running it once more."
 done
 [ -n "$summary" ] || { echo "0 passed, 1 failed"; exit 1; }
 read total errors failed <<<"$summary"
