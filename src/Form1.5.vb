@@ -263,7 +263,6 @@ Implements IMessageFilter
         fs.Close()
         sr.Close()
     End Sub
-
     ' The Favorites menu lists the favorites below "Add to Favorites", read again each time it opens.
     Private Sub FavoritesToolStripMenuItem_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles FavoritesToolStripMenuItem.DropDownOpening
         While FavoritesToolStripMenuItem.DropDownItems.Count > 1

@@ -32,8 +32,8 @@ Friend Class Browser
         frmform1 = Nothing
         Dim ui As New Thread(Sub()
                                  Call (New Global.SecurityBrowser.My.MyApplication).Run(New String() {})
-                                 ' Mono hands a web service reply to the thread that asked for it, so the
-                                 ' thread goes on taking messages after its window is gone.
+                                 ' Mono hands every web service reply to the UI thread that made its first
+                                 ' window, so each thread goes on taking messages after its window is gone.
                                  Application.Run()
                              End Sub)
         ui.SetApartmentState(ApartmentState.STA)
