@@ -11,18 +11,19 @@ Partial Public Class Form1
 
     Private Sub browser2_DocumentComplete(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_DocumentCompleteEvent)
         'this functions handles everything that needs to happen when a web browser page has completly loaded.
+        Dim currentBrowser2 As AxWebBrowser = CType(sender, AxWebBrowser) ' the browser whose page loaded, in any tab
 
-        If browser2.LocationURL.ToLower.IndexOf("http://") > -1 Then
-            currentDomain2 = browser2.LocationURL.Replace("http://", "")
+        If currentBrowser2.LocationURL.ToLower.IndexOf("http://") > -1 Then
+            currentDomain2 = currentBrowser2.LocationURL.Replace("http://", "")
         End If
 
-        If browser2.LocationURL.ToLower.IndexOf("https://") > -1 Then
-            currentDomain2 = browser2.LocationURL.Replace("https://", "")
+        If currentBrowser2.LocationURL.ToLower.IndexOf("https://") > -1 Then
+            currentDomain2 = currentBrowser2.LocationURL.Replace("https://", "")
         End If
 
         Domainindex = currentDomain2.IndexOf("/")
 
-        If Domainindex > -1 And Domainindex <> currentDomain2.Length - 1 Then
+        If Domainindex > -1 Then
             currentDomain2 = currentDomain2.Remove(Domainindex, currentDomain2.Length - Domainindex)
         End If
 
@@ -46,14 +47,16 @@ Partial Public Class Form1
         pic_stop.Image = LoadImagesModule.stop_image_grey 'disable stop button
         browserBusy = False
         pic_stop.Enabled = False
-        cb_address.Text = browser2.LocationURL 'get the current url
         browser2 = TabStrip1.Controls.Item(selectedTab).Controls.Item(0)
+        cb_address.Text = browser2.LocationURL 'get the current url
         browser2.Focus()
         textboxCounter = 0
-        If goLogin Then 'go_login
+        ' The login is filled only into a page of the host it was asked for; the offers are made only
+        ' for the selected tab's page, which they fill.
+        If goLogin And New UriBuilder(currentBrowser2.LocationURL).Host = newDomain Then 'go_login
             PasswordDone = False
             UsernameDone = False
-            WebDoc = browser2.Document
+            WebDoc = currentBrowser2.Document
             For X1 = 0 To 99 Step 1
                 field = WebDoc.getElementsByTagName("input").item(X1)
                 If field IsNot Nothing Then
@@ -68,7 +71,7 @@ Partial Public Class Form1
                 End If
             Next
             goLogin = False
-        ElseIf go_password Then
+        ElseIf go_password And currentBrowser2 Is browser2 Then
             PasswordFieldFound = False
             WebDoc = browser2.Document
             textboxCounter = 0
@@ -109,17 +112,17 @@ Partial Public Class Form1
         If possibleAd = True Then
             possibleAd = False
 
-            If browser2.LocationURL.ToLower.IndexOf("http://") > -1 Then
-                currentDomain3 = browser2.LocationURL.Replace("http://", "")
+            If CStr(e.uRL).ToLower.IndexOf("http://") > -1 Then
+                currentDomain3 = CStr(e.uRL).Replace("http://", "")
             End If
 
-            If browser2.LocationURL.ToLower.IndexOf("https://") > -1 Then
-                currentDomain3 = browser2.LocationURL.Replace("https://", "")
+            If CStr(e.uRL).ToLower.IndexOf("https://") > -1 Then
+                currentDomain3 = CStr(e.uRL).Replace("https://", "")
             End If
 
             Domainindex2 = currentDomain3.IndexOf("/")
 
-            If Domainindex2 > -1 And Domainindex2 <> currentDomain3.Length - 1 Then
+            If Domainindex2 > -1 Then
                 currentDomain3 = currentDomain3.Remove(Domainindex2, currentDomain3.Length - Domainindex2)
             End If
 
@@ -193,12 +196,19 @@ Partial Public Class Form1
         End If
 
         If PopupBlockerOn = True And BlockAllPopups = False Then
-            possibleAd = True
             keyValue = "Software\PelsaTra\SecurityBrowser"
-            regVersion = Registry.LocalMachine.OpenSubKey(keyValue, True)
-            regVersion.SetValue("Go1HomePage", "True")
-            regVersion.Close()
+            ' Without the key, or the right to write it (a user who is no administrator), the popup's
+            ' window opens its home pages first.
+            Try
+                regVersion = Registry.LocalMachine.OpenSubKey(keyValue, True)
+                regVersion.SetValue("Go1HomePage", "True")
+                regVersion.Close()
+            Catch ex As Exception
+            End Try
             Dim window As New Form1
+            ' The popup's window checks its first address against this page's domain.
+            window.possibleAd = True
+            window.old_domain = old_domain
             window.AxWebBrowser1.RegisterAsBrowser = True
             e.ppDisp = window.AxWebBrowser1.Application
             window.Visible = True
@@ -273,6 +283,7 @@ Partial Public Class Form1
 
         browser2 = TabStrip1.Controls.Item(selectedTab).Controls.Item(0)
         browser2.Navigate2(URL)
+        newDomain = New UriBuilder(URL).Host
         goLogin = True
         PasswordWizardUsername = username
         PasswordWizardPassword = password
@@ -488,7 +499,7 @@ Partial Public Class Form1
 
 
     Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         browser2 = TabStrip1.Controls.Item(selectedTab).Controls.Item(0)
         browser2.Navigate2(OpenFileDialog1.FileName)
     End Sub
@@ -502,6 +513,7 @@ Partial Public Class Form1
         selectedTab = TabStrip1.SelectedIndex
         If selectedTab > 0 Then
             browser2 = TabStrip1.Controls.Item(selectedTab).Controls.Item(0)
+            browser2.Dispose()
             TabStrip1.Controls.RemoveAt(selectedTab)
 
             System.GC.Collect()

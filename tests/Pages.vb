@@ -12,6 +12,8 @@ Friend Module Pages
     Friend ReadOnly Requested As New List(Of String)
     ' A page named here is answered only after this many milliseconds.
     Friend ReadOnly Slow As New Dictionary(Of String, Integer)
+    ' A page named here is answered with a redirect to this address.
+    Friend ReadOnly Moved As New Dictionary(Of String, String)
     Private listener As HttpListener
 
     ' Serves html at Site & name and gives back its address.
@@ -39,14 +41,17 @@ Friend Module Pages
 
     Private Sub Respond(ByVal context As HttpListenerContext)
         Dim name As String = context.Request.Url.AbsolutePath.TrimStart("/"c)
-        Dim html As String = Nothing, delay As Integer
+        Dim html As String = Nothing, delay As Integer, target As String = Nothing
         SyncLock served
             Requested.Add(name)
             served.TryGetValue(name, html)
             Slow.TryGetValue(name, delay)
+            Moved.TryGetValue(name, target)
         End SyncLock
         Thread.Sleep(delay)
-        If html Is Nothing Then
+        If target IsNot Nothing Then
+            context.Response.Redirect(target)
+        ElseIf html Is Nothing Then
             context.Response.StatusCode = 404
         Else
             Dim bytes() As Byte = Encoding.UTF8.GetBytes(html)

@@ -94,6 +94,42 @@ Public Class PasswordTests
     End Sub
 
     <Fact>
+    Public Sub Login_ThatEndsOnAnotherSite_FillsNothingThere()
+        Dim elsewhere As String = Pages.Serve("login.htm", LoginPage).Replace(Pages.Site, Pages.OtherSite)
+        Pages.Moved("moved.htm") = elsewhere
+        Using browser As New Browser()
+            browser.WaitForPage(Browser.StartPage)
+            browser.Run(Sub() browser.Form.GoWebsiteLogin(Pages.Site & "moved.htm", "alice", "s3cret"))
+            browser.WaitForPage(elsewhere)
+            Assert.Equal({"", ""}, Boxes(browser))
+            Assert.Equal("Do you want the Password Wizard to fill in your username and password at this website?", browser.Answer("No"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ABackgroundTabsPage_BringsNoOfferForTheSelectedTabsPage()
+        Dim login As String = Pages.Serve("login.htm", LoginPage).Replace(Pages.Site, Pages.OtherSite)
+        Dim background As String = Pages.Serve("background.htm", "<html><body>background</body></html>")
+        Pages.Slow("background.htm") = 3000
+        Using browser As New Browser()
+            browser.WaitForPage(Browser.StartPage)
+            browser.Run(Sub() browser.Form.cb_address.Text = login)
+            browser.Run(Sub() browser.Form.btn_go.PerformClick())
+            browser.Answer("Yes")
+            Assert.Equal("No password record was found for this website. Do you wish to create one?", browser.Answer("No"))
+            browser.Run(Sub() browser.Form.BrowserTabToolStripMenuItem.PerformClick())
+            browser.WaitForPage(Browser.StartPage)
+            browser.Run(Sub() browser.Form.cb_address.Text = background)
+            browser.Run(Sub() browser.Form.btn_go.PerformClick())
+            browser.ClickTab(0)
+            browser.WaitFor(Function() CType(browser.Form.TabStrip1.Controls(1).Controls(0), AxSHDocVw.AxWebBrowser).LocationURL = background, "the background tab's page")
+            Threading.Thread.Sleep(1000)
+            Assert.Empty(browser.Value(Function() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()))
+            Assert.Equal(login, browser.Value(Function() browser.Form.cb_address.Text))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LoginPage_OffersThePasswordWizardOncePerSite()
         Dim login As String = Pages.Serve("login.htm", LoginPage).Replace(Pages.Site, Pages.OtherSite)
         Using browser As New Browser()

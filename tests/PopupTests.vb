@@ -44,6 +44,13 @@ Public Class PopupTests
             Assert.Equal("False", Browser.Setting("Go1HomePage"))
             window.Invoke(Sub() window.ExitToolStripMenuItem.PerformClick())
             Assert.True(window.IsDisposed)
+            ' A popup of another site is taken for an ad: its page is not loaded.
+            Pages.Serve("ad.htm", "<html><body>ad</body></html>")
+            Pages.Requested.Clear()
+            browser.Go(Pages.Serve("adopener.htm", "<html><body>opener<script>window.open('" & Pages.OtherSite & "ad.htm', 'ad', '');</script></body></html>"))
+            Popup(browser)
+            Threading.Thread.Sleep(1500)
+            Assert.DoesNotContain("ad.htm", Pages.Requested)
         End Using
     End Sub
 

@@ -305,6 +305,7 @@ Namespace AxSHDocVw
                         Dim where As Uri = MakeUri(address)
                         url = where.AbsoluteUri
                         html = Fetch(where)
+                        url = where.AbsoluteUri
                     Catch ex As Exception
                         failure = ex.Message
                     End Try
@@ -323,7 +324,8 @@ Namespace AxSHDocVw
             Return New Uri("http://" & address)
         End Function
 
-        Private Shared Function Fetch(ByVal where As Uri) As String
+        ' Gives back the page; where becomes the address it came from after any redirect, as IE shows it.
+        Private Shared Function Fetch(ByRef where As Uri) As String
             If where.Scheme = "about" Then Return "<html><head><title></title></head><body></body></html>"
             If where.IsFile Then Return File.ReadAllText(where.LocalPath)
             ' A connection of its own for each page, and a time limit, as IE gives up on a silent server.
@@ -331,6 +333,7 @@ Namespace AxSHDocVw
             request.KeepAlive = False
             request.Timeout = 20000
             Using response As WebResponse = request.GetResponse(), reader As New StreamReader(response.GetResponseStream(), System.Text.Encoding.UTF8)
+                where = response.ResponseUri
                 Return reader.ReadToEnd()
             End Using
         End Function
