@@ -167,6 +167,7 @@ Partial Public Class Form1
         regVersion = Registry.LocalMachine.OpenSubKey(keyValue, False)
         If Not regVersion Is Nothing Then
             weatherZipCode = regVersion.GetValue("WeatherZipCode", "")
+            regVersion.Close()
         End If
 
         If (weatherZipCode <> "") Then
@@ -253,7 +254,6 @@ Partial Public Class Form1
     Private Sub pic_mediaPlayer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pic_mediaPlayer.Click
         Try
             Shell("C:\Program Files\Windows Media Player\wmplayer.exe", AppWinStyle.MinimizedFocus)
-            Shell("C:\Program Files\Windows Media Player\wmplayer.exe", AppWinStyle.MinimizedFocus)
         Catch ex As Exception
             MsgBox("Can not find Windows Media Player.")
         End Try
@@ -292,17 +292,27 @@ Partial Public Class Form1
 
     Private Sub ie_BeforeNavigate2(ByVal pDisp As Object, ByRef URL As Object, ByRef Flags As Object, ByRef TargetFrameName As Object, ByRef PostData As Object, ByRef Headers As Object, ByRef Cancel As Boolean)
         browser2 = TabStrip1.Controls(selectedTab).Controls(0)
-        Dim domainName As String = browser2.LocationURL
+        ' The host alone, so that no dot of the path counts.
+        Dim domainName As String = New UriBuilder(browser2.LocationURL).Host
         Dim domainindex1 As Int16 = domainName.IndexOf(".", 0)
 
         Dim domainindex2 As Int16 = domainName.IndexOf(".", domainindex1 + 1)
+        If domainindex2 < 0 Then
+            ' With fewer than two dots the name is the host's first part, as "example" of example.com.
+            domainindex2 = (domainName & ".").IndexOf(".")
+            domainindex1 = -1
+        End If
 
         domainName = domainName.Substring(domainindex1 + 1, domainindex2 - domainindex1 - 1)
         domainName = domainName.ToLower
 
-        Dim domainURL As String = URL
+        Dim domainURL As String = New UriBuilder(CStr(URL)).Host
         domainindex1 = domainURL.IndexOf(".", 0)
         domainindex2 = domainURL.IndexOf(".", domainindex1 + 1)
+        If domainindex2 < 0 Then
+            domainindex2 = (domainURL & ".").IndexOf(".")
+            domainindex1 = -1
+        End If
 
         domainURL = domainURL.Substring(domainindex1 + 1, domainindex2 - domainindex1 - 1)
         domainURL = domainURL.ToLower
@@ -400,6 +410,8 @@ Partial Public Class Form1
         End If
         browser2 = TabStrip1.Controls(selectedTab).Controls(0)
         WebDoc = browser2.Document
+        ' The card's number and security code are filled only into a page that came over https.
+        Dim securePage As Boolean = browser2.LocationURL.ToLower.StartsWith("https://")
         For x1 = 0 To 99
             field = WebDoc.getElementsByTagName("input").item(x1)
             If Not field Is Nothing Then
@@ -417,13 +429,13 @@ Partial Public Class Form1
                     If (fieldname.ToLower.IndexOf("email") > -1) Then field.value = useremail
                     If (fieldname.ToLower.IndexOf("ho") > -1 And fieldname.ToLower.IndexOf("phone") > -1) Then field.value = userhphone
                     If (fieldname.ToLower.IndexOf("wo") > -1 And fieldname.ToLower.IndexOf("phone") > -1) Then field.value = userwphone
-                    If (fieldname.ToLower.IndexOf("card") > -1) Then field.value = usercardnum
+                    If securePage And (fieldname.ToLower.IndexOf("card") > -1) Then field.value = usercardnum
                     If (fieldname.ToLower.IndexOf("card") > -1 And fieldname.ToLower.IndexOf("name") > -1) Then field.value = usercardname
                     If (fieldname.ToLower.IndexOf("exp") > -1 And fieldname.ToLower.IndexOf("y") > -1) Then field.value = userexpyear
                     If (fieldname.ToLower.IndexOf("exp") > -1 And fieldname.ToLower.IndexOf("m") > -1) Then field.value = userexpmonth
 
                     If (fieldname.ToLower.IndexOf("card") > -1 And fieldname.ToLower.IndexOf("type") > -1) Then field.value = usercardtype
-                    If (fieldname.ToLower.IndexOf("cvv2") > -1) Then field.value = usercvv2
+                    If securePage And (fieldname.ToLower.IndexOf("cvv2") > -1) Then field.value = usercvv2
 
                 End If
             End If
@@ -454,7 +466,7 @@ Partial Public Class Form1
     Private Sub cb_search_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cb_search.SelectionChangeCommitted
         If cb_search.Text <> "" Then
             browser2 = TabStrip1.Controls(selectedTab).Controls(0)
-            browser2.Navigate2(searchString.Replace("<<keyword>>", cb_search.Text))
+            browser2.Navigate2(searchString.Replace("<<keyword>>", Uri.EscapeDataString(cb_search.Text)))
             cb_search.Select()
         End If
 

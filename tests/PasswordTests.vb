@@ -172,7 +172,8 @@ Public Class PasswordTests
                                                        Dim inputs = CType(browser.Page.Document, mshtml.HTMLDocument).getElementsByTagName("input")
                                                        Return names.Select(Function(name, i) CType(inputs.item(i), mshtml.HTMLTextAreaElement).value).ToArray()
                                                    End Function)
-            Assert.Equal({"Ann", "Lee", "1 Main St", "Springfield", "12345", "555-1000", "555-2000", "4111", "ANN LEE", "07", "2030", "123"}, filled)
+            ' The card's number and security code go to an https page only; this one is plain http.
+            Assert.Equal({"Ann", "Lee", "1 Main St", "Springfield", "12345", "555-1000", "555-2000", "", "ANN LEE", "07", "2030", ""}, filled)
         End Using
     End Sub
 
