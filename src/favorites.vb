@@ -42,10 +42,16 @@ Public Class Favorites
 
     Private Sub btn_ok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ok.Click
         Dim fs As FileStream
+        AddName(txtbox_name.Text, browserURL2) ' the name as edited, without what a file name can't hold
         ' Lines of the shortcut file are separated by a carriage return only.
         Dim shortcut As String = "BASEURL=" & browserURL2 & Chr(13) & "[INTERNETSHORTCUT]" & Chr(13) & "URL=" & browserURL2 & Chr(13)
         ' FileMode.Create replaces any existing favorite with the same name.
-        fs = New FileStream(installFolder & "favorites/" & txtbox_name.Text & ".url", FileMode.Create)
+        Try
+            fs = New FileStream(installFolder & "favorites/" & txtbox_name.Text & ".url", FileMode.Create)
+        Catch ex As Exception
+            MsgBox("Can not save this favorite.")
+            Exit Sub
+        End Try
         Dim sw As StreamWriter
         sw = New StreamWriter(fs)
         sw.Write(shortcut)

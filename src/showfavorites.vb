@@ -14,7 +14,7 @@ Public Class ShowFavorites
     Friend Sub ShowFavorites_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' GetFileSystemEntries returns full paths of files and subfolders alike. Only entries
-        ' whose path contains ".url" are listed.
+        ' whose extension is ".url", in any case, are listed.
         Dim fList() As String = IO.Directory.GetFileSystemEntries(installFolder & "favorites")
         Dim f As String
 
@@ -26,11 +26,11 @@ Public Class ShowFavorites
             flo = New System.IO.FileInfo(f)
 
 
-            If f.IndexOf(".url") > -1 Then
+            If flo.Extension.ToLower = ".url" Then
 
                 ' Items show the file name without ".url", so the open and delete handlers rebuild
                 ' the path from the item text plus ".url".
-                lb_favorites.Items.Add(flo.Name.Replace(".url", ""))
+                lb_favorites.Items.Add(IO.Path.GetFileNameWithoutExtension(f))
             Else
             End If
             flo = Nothing
@@ -48,14 +48,13 @@ Public Class ShowFavorites
         fs = New IO.FileStream(installFolder & "favorites/" & lb_favorites.SelectedItem & ".url", IO.FileMode.Open)
         sr = New IO.StreamReader(fs)
         EndOfFile = sr.ReadLine()
-        ' Late-bound comparison treats an empty line as equal to Nothing, so reading also stops at
-        ' the first blank line.
-        While (Not EndOfFile = Nothing)
+        ' Reading goes on past blank lines to the end of the file.
+        While EndOfFile IsNot Nothing
             Dim newString As String
             newString = EndOfFile
             ' Only lines starting with "URL" are used. If several match, the last one wins.
             If newString.IndexOf("URL") = 0 Then
-                favoritesURL = newString.Replace("URL=", "")
+                favoritesURL = newString.Substring(newString.IndexOf("=") + 1)
             End If
             EndOfFile = sr.ReadLine()
 

@@ -23,6 +23,13 @@ Public Class FavoritesTests
             Assert.Equal({"Add to Favorites", "News Today"}, browser.Value(Function() browser.Form.FavoritesToolStripMenuItem.DropDownItems.Cast(Of ToolStripItem)().Select(Function(item) item.Text).ToArray()))
             browser.Click(browser.Value(Function() browser.Form.FavoritesToolStripMenuItem.DropDown), browser.Value(Function() browser.Form.FavoritesToolStripMenuItem.DropDownItems(1).Bounds.Location + New Drawing.Size(10, 5)))
             browser.WaitForPage(news)
+            ' A name edited to hold a character no file name can is saved without it, in the favorites folder.
+            browser.Post(Sub() browser.Form.AddToFavoritesToolStripMenuItem.PerformClick())
+            Dim edited As Favorites = browser.WaitForDialog(Of Favorites)()
+            edited.Invoke(Sub() edited.txtbox_name.Text = "News/Today")
+            edited.Invoke(Sub() edited.btn_ok.PerformClick())
+            browser.WaitFor(Function() Not edited.Visible, "the dialog to close")
+            Assert.True(File.Exists(installFolder & "favorites/NewsToday.url"))
         End Using
     End Sub
 
@@ -31,7 +38,8 @@ Public Class FavoritesTests
         Dim help As String = "http://127.0.0.1:8731/help.htm"
         Using browser As New Browser()
             browser.WaitForPage(Browser.StartPage)
-            File.WriteAllText(installFolder & "favorites/Help.url", "BASEURL=" & help & vbCr & "[INTERNETSHORTCUT]" & vbCr & "URL=" & help & vbCr)
+            ' As Internet Explorer writes a shortcut: a blank line before its [InternetShortcut] section.
+            File.WriteAllText(installFolder & "favorites/Help.url", "[DEFAULT]" & vbCrLf & "BASEURL=" & help & vbCrLf & vbCrLf & "[InternetShortcut]" & vbCrLf & "URL=" & help & vbCrLf)
             File.WriteAllText(installFolder & "favorites/Other.url", "URL=http://127.0.0.1:8731/update.htm" & vbCr)
             File.WriteAllText(installFolder & "favorites/notes.txt", "not a favorite")
             browser.Click(browser.Form.pic_favorites)
