@@ -94,7 +94,7 @@ Partial Public Class EditNewPassword
         txtbox_record_name.Text = title
         txtbox_username.Text = username
         txtbox_password.Text = password
+        Me.ActiveControl = txtbox_record_name
         Me.ShowDialog()
-        txtbox_record_name.Focus()
     End Sub
 End Class

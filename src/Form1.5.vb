@@ -35,7 +35,10 @@ Implements IMessageFilter
                 Dim subkey1 As String = "Software\Microsoft\Internet Explorer\Main"
                 Dim rkey As RegistryKey
                 rkey = Registry.CurrentUser.OpenSubKey(subkey1, False)
-                regVersion.SetValue("StartPage1", rkey.GetValue("Start Page", ""))
+                If Not rkey Is Nothing Then
+                    regVersion.SetValue("StartPage1", rkey.GetValue("Start Page", ""))
+                    rkey.Close()
+                End If
                 regVersion.SetValue("doonce", "1")
                 ' Popup blocking defaults to on, with block-all off; only the exact value "T"
                 ' counts as on when read back.
@@ -80,6 +83,7 @@ Implements IMessageFilter
                     cb_address.Items.Add(regVersion.GetValue("ad" & x2.ToString, ""))
                 End If
             Next
+            regVersion.Close()
         End If
         Panel1.Width = Me.Width
 
@@ -131,7 +135,6 @@ Implements IMessageFilter
         AddHandler browser2.NewWindow2, AddressOf browser2_NewWindow2
         AddHandler browser2.DownloadComplete, AddressOf browser2_DownloadComplete
         AddHandler browser2.ProgressChange, AddressOf browser2_ProgressChange
-        AddHandler browser2.StatusTextChange, AddressOf browser2_StatusTextChange
         AddHandler browser2.StatusTextChange, AddressOf browser2_StatusTextChange
         AddHandler browser2.ControlRemoved, AddressOf browser2_ControlRemoved
         AddHandler browser2.WindowSetHeight, AddressOf browser2_WindowSetHeight
@@ -228,16 +231,17 @@ Implements IMessageFilter
         If DaysDiff > 6 And ProductVer <> Application.ProductVersion Then
             Dim UpdateURL As String = ws.GetUpdateLocation()
             'just notify them of the availability of any new product version
-            ' The reply can come on the web service's thread; the prompt is shown on the window's own.
+            ' The reply can come on the web service's thread; the prompt is shown and the browser driven
+            ' on the window's own.
             response = Me.Invoke(New Func(Of MsgBoxResult)(Function() MsgBox("A new version of Security Browser is available. Do you wish to download and install it?", MsgBoxStyle.YesNo)))
             If response = vbYes Then
-                browser2.Navigate2(UpdateURL)
+                Me.Invoke(New MethodInvoker(Sub() browser2.Navigate2(UpdateURL)))
             End If
             ' The date is stamped only when the prompt is shown, so answering No still postpones
             ' the next prompt by a week.
             regVersion.SetValue("ProductUpdateDate", Now)
-            regVersion.Close()
         End If
+        regVersion.Close()
     End Sub
     Public Sub GoFavorite(ByVal sender As System.Object, ByVal e As System.EventArgs)
         objCurMenuItem = CType(sender, ToolStripMenuItem)
@@ -247,12 +251,12 @@ Implements IMessageFilter
         fs = New FileStream(installFolder & "favorites/" & menuitem & ".url", FileMode.Open)
         sr = New StreamReader(fs)
         EndOfFile = sr.ReadLine()
-        While Not EndOfFile = Nothing
+        While EndOfFile IsNot Nothing
             'when the URL line is detected, take the address from it
             Dim line As String = CStr(EndOfFile)
             ' Only lines that begin with "URL" are used, and the last one wins. If there is none,
             ' favoritesURL keeps whatever it held before.
-            If line.IndexOf("URL") = 0 Then favoritesURL = line.Replace("URL=", "")
+            If line.IndexOf("URL") = 0 Then favoritesURL = line.Substring(line.IndexOf("=") + 1)
             EndOfFile = sr.ReadLine()
         End While
 
@@ -273,7 +277,9 @@ Implements IMessageFilter
         Next
     End Sub
     Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        Me.CreateGraphics().DrawLine(Pens.Black, 0, StatusStrip1.Top, Me.Width, StatusStrip1.Top)
+        Using lineGraphics As Graphics = Me.CreateGraphics()
+            lineGraphics.DrawLine(Pens.Black, 0, StatusStrip1.Top, Me.Width, StatusStrip1.Top)
+        End Using
 
         Panel1.Width = Me.Width
         TabStrip1.Width = Me.Width - 2
@@ -333,7 +339,7 @@ Implements IMessageFilter
             regVersion.Close()
         Else
             browser2 = CType(TabStrip1.Controls(selectedTab).Controls(0), AxWebBrowser)
-            browser2.Navigate2(CType(searchString.Replace("<<keyword>>", addressString), Object))
+            browser2.Navigate2(CType(searchString.Replace("<<keyword>>", Uri.EscapeDataString(addressString)), Object))
 
             cb_search.Text = addressString
             cb_search.Select()
@@ -374,7 +380,7 @@ Implements IMessageFilter
         Dim ItemLine As String
         If cb_search.Text <> "" Then
             browser2 = CType(TabStrip1.Controls(selectedTab).Controls(0), AxWebBrowser)
-            browser2.Navigate2(CType(searchString.Replace("<<keyword>>", cb_search.Text), Object))
+            browser2.Navigate2(CType(searchString.Replace("<<keyword>>", Uri.EscapeDataString(cb_search.Text)), Object))
             cb_search.Select()
             searchTermExists = False
             keyValue = "Software\PelsaTra\SecurityBrowser"
