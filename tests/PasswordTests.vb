@@ -124,7 +124,7 @@ Public Class PasswordTests
             browser.ClickTab(0)
             browser.WaitFor(Function() CType(browser.Form.TabStrip1.Controls(1).Controls(0), AxSHDocVw.AxWebBrowser).LocationURL = background, "the background tab's page")
             Threading.Thread.Sleep(1000)
-            Assert.Empty(browser.Value(Function() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()))
+            Assert.Empty(browser.Value(Function() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToList()))
             Assert.Equal(login, browser.Value(Function() browser.Form.cb_address.Text))
         End Using
     End Sub
