@@ -53,7 +53,7 @@ Partial Public Class Form1
         textboxCounter = 0
         ' The login is filled only into a page of the host it was asked for; the offers are made only
         ' for the selected tab's page, which they fill.
-        If goLogin And New UriBuilder(currentBrowser2.LocationURL).Host = newDomain Then 'go_login
+        If goLogin AndAlso New UriBuilder(currentBrowser2.LocationURL).Host = newDomain Then 'go_login
             PasswordDone = False
             UsernameDone = False
             WebDoc = currentBrowser2.Document
