@@ -56,7 +56,7 @@ Partial Public Class Form1
 
 #Region "Common Declarations"
 
-    Dim GetHwhdnOnce As Boolean = False
+    Dim GetHwndOnce As Boolean = False
     Public ToolbarVisible As Boolean = True
     Public MenubarVisible As Boolean = True
     Public WindowResizable As Boolean = True

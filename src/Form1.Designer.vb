@@ -48,7 +48,7 @@ Partial Public Class Form1
         Me.CMYahoo = New System.Windows.Forms.MenuItem
         Me.CMMSN = New System.Windows.Forms.MenuItem
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip
-        Me.MenueItemFile = New System.Windows.Forms.ToolStripMenuItem
+        Me.FileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.NewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.BrowserTabToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.OpenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -408,19 +408,19 @@ Partial Public Class Form1
         'MenuStrip1
         '
         Me.MenuStrip1.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(220, Byte), Integer))
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenueItemFile, Me.EditToolStripMenuItem, Me.ViewToolStripMenuItem, Me.FavoritesToolStripMenuItem, Me.ToolsToolStripMenuItem, Me.HelpToolStripMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.EditToolStripMenuItem, Me.ViewToolStripMenuItem, Me.FavoritesToolStripMenuItem, Me.ToolsToolStripMenuItem, Me.HelpToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(856, 24)
         Me.MenuStrip1.TabIndex = 31
         Me.MenuStrip1.Text = "MenuStrip1"
         '
-        'MenueItemFile
+        'FileToolStripMenuItem
         '
-        Me.MenueItemFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripMenuItem, Me.OpenToolStripMenuItem, Me.PrintToolStripMenuItem, Me.PropertiesToolStripMenuItem, Me.CloseBrowserTabToolStripMenuItem, Me.ExitToolStripMenuItem})
-        Me.MenueItemFile.Name = "MenueItemFile"
-        Me.MenueItemFile.Size = New System.Drawing.Size(35, 20)
-        Me.MenueItemFile.Text = "File"
+        Me.FileToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NewToolStripMenuItem, Me.OpenToolStripMenuItem, Me.PrintToolStripMenuItem, Me.PropertiesToolStripMenuItem, Me.CloseBrowserTabToolStripMenuItem, Me.ExitToolStripMenuItem})
+        Me.FileToolStripMenuItem.Name = "FileToolStripMenuItem"
+        Me.FileToolStripMenuItem.Size = New System.Drawing.Size(35, 20)
+        Me.FileToolStripMenuItem.Text = "File"
         '
         'NewToolStripMenuItem
         '

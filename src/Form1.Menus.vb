@@ -224,7 +224,7 @@ Partial Public Class Form1
         ' check for a click on the close button of my Form's Window ----------
         ' PreFilter Message TRAPS ALL windows Messages for our APP
         ' we might get also other Msgs from other Window than from our UI
-        If m.HWnd = CType(mainHwhnd, IntPtr) Then
+        If m.HWnd = CType(mainHwnd, IntPtr) Then
             ' &HA1 is WM_NCLBUTTONDOWN and 20 is HTCLOSE, a press on the title-bar close button.
             ' Returning True swallows it, so the window closes only through UserClosing's rule.
             If m.WParam = CType(20, IntPtr) And m.Msg = &HA1 Then

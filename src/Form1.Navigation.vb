@@ -8,9 +8,9 @@ Implements IMessageFilter
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The main handle is captured only on the first load.
-        If GetHwhdnOnce = False Then
-            mainHwhnd = CType(Me.Handle, Integer)
-            GetHwhdnOnce = True
+        If GetHwndOnce = False Then
+            mainHwnd = CType(Me.Handle, Integer)
+            GetHwndOnce = True
         End If
 
         ' The form filters application messages through its own IMessageFilter implementation.

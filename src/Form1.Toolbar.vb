@@ -463,7 +463,7 @@ Partial Public Class Form1
         browser2.Navigate2("http://www.cnn.com")
     End Sub
 
-    Private Sub cb_search_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cb_search.SelectionChangeCommitted
+    Private Sub cb_search_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cb_search.SelectionChangeCommitted
         If cb_search.Text <> "" Then
             browser2 = TabStrip1.Controls(selectedTab).Controls(0)
             browser2.Navigate2(searchString.Replace("<<keyword>>", Uri.EscapeDataString(cb_search.Text)))
@@ -482,7 +482,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub cb_address_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cb_address.SelectionChangeCommitted
+    Private Sub cb_address_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles cb_address.SelectionChangeCommitted
 
         If cb_address.Text <> "" Then
             browser2 = TabStrip1.Controls(selectedTab).Controls(0)

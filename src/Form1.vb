@@ -82,7 +82,7 @@ Partial Public Class Form1
     Private position As Point
     Private fieldname As String
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
-    Friend WithEvents MenueItemFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TabStrip1 As ActiproSoftware.UIStudio.TabStrip.TabStrip
     Friend WithEvents TabStripPage1 As ActiproSoftware.UIStudio.TabStrip.TabStripPage
     Private textboxCounter As Short
@@ -129,7 +129,7 @@ Partial Public Class Form1
     Private sw As StreamWriter
     Private x4 As Short
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
-    Private mainHwhnd As Integer
+    Private mainHwnd As Integer
     Private possibleAd As Boolean
     Private currentDomain3 As String
     Private Domainindex2 As Short
