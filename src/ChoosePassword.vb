@@ -10,9 +10,6 @@ Partial Public Class ChoosePassword
         'Add any initialization after the InitializeComponent() call
     End Sub
 
-    Private seletcedIndex As Short
-    Private selectedIndexCollection As ListView.SelectedIndexCollection
-
     Private Sub btn_cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_cancel.Click
 
         lv_records.Dispose()
@@ -58,11 +55,7 @@ Partial Public Class ChoosePassword
     End Sub
 
     Private Sub SendBackUsernameAndPassword()
-        selectedIndexCollection = lv_records.SelectedIndices
-        seletcedIndex = CShort(selectedIndexCollection(0))
-
-        Dim entry As New ListViewItem("item1")
-        entry = lv_records.Items(seletcedIndex)
+        Dim entry As ListViewItem = lv_records.Items(lv_records.SelectedIndices(0))
 
         frmform1.LoginPassword(entry.SubItems(2).Text, entry.SubItems(3).Text)
 

@@ -298,7 +298,6 @@ Partial Public Class Form1
         'have to get username and password
         Dim t_username, t_password As String
 
-        WebDoc = browser2.Document
         PasswordDone = False
         UsernameDone = False
         WebDoc = browser2.Document

@@ -31,8 +31,7 @@ Partial Public Class Form1
             Loop
             Shell("C:\windows\notepad.exe " & installFolder & "temp.txt", AppWinStyle.NormalFocus, False, -1)
         Catch ex As Exception
-            Dim result As Short
-            result = MsgBox("Can not find Notepad.")
+            MsgBox("Can not find Notepad.")
         End Try
     End Sub
 

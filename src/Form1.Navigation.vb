@@ -45,27 +45,19 @@ Implements IMessageFilter
                 regVersion.SetValue("BlockAllPopups", "")
                 regVersion.SetValue("PopupBlockerOn", "T")
 
-                Dim sFldrExists As String
-                sFldrExists = System.IO.Directory.Exists(installFolder & "favorites")
-                If Not CType(sFldrExists, Boolean) Then
+                If Not System.IO.Directory.Exists(installFolder & "favorites") Then
                     System.IO.Directory.CreateDirectory(installFolder & "favorites/")
                 End If
-                sFldrExists = CType(False, String)
-                sFldrExists = System.IO.Directory.Exists("C:\Documents and Settings\Administrator\Favorites")
-                If CType(sFldrExists, Boolean) Then
-                    Dim f(System.IO.Directory.GetFiles("C:\Documents and Settings\Administrator\Favorites").GetLength(0) - 1) As String
+                If System.IO.Directory.Exists("C:\Documents and Settings\Administrator\Favorites") Then
+                    Dim f() As String = System.IO.Directory.GetFiles("C:\Documents and Settings\Administrator\Favorites")
                     Dim i As Short
-                    f = System.IO.Directory.GetFiles("C:\Documents and Settings\Administrator\Favorites")
                     For i = 0 To f.Length - 1
                         ' Existing files are overwritten. The target name is the source path with
                         ' the source folder prefix removed, so only the file name is kept.
                         System.IO.File.Copy(f(i), installFolder & "favorites/" & f(i).Replace("C:\Documents and Settings\Administrator\Favorites\", ""), True)
                     Next i
                 End If
-                fileexists = False
-                fileexists = System.IO.File.Exists(installFolder & "precords.txt")
-                If fileexists = True Then
-                Else
+                If Not System.IO.File.Exists(installFolder & "precords.txt") Then
                     System.IO.File.Create(installFolder & "precords.txt").Close()
                 End If
 
@@ -109,17 +101,17 @@ Implements IMessageFilter
             ' The search string, help URL and version arrive through callbacks. The fallback
             ' values are used only when the Begin call itself throws; otherwise the fields stay
             ' unset until the reply comes.
-            ar = ws.BeginGetSearchString(AddressOf GetSearchStringCallBackMethod, Nothing)
+            ws.BeginGetSearchString(AddressOf GetSearchStringCallBackMethod, Nothing)
         Catch ex As Exception
             searchString = "http://www.finder.example/query.php?keywords=<<keyword>>"
         End Try
         Try
-            ar2 = ws.BeginGethelpURL(AddressOf GetHelpFileCallBackMethod, Nothing)
+            ws.BeginGethelpURL(AddressOf GetHelpFileCallBackMethod, Nothing)
         Catch ex As Exception
             helpFile = "http://www.helpdesk.example/help.htm"
         End Try
         Try
-            ar3 = ws.BeginGetProductVersion(AddressOf GetProductVerCallBackMethod, Nothing)
+            ws.BeginGetProductVersion(AddressOf GetProductVerCallBackMethod, Nothing)
         Catch ex As Exception
         End Try
         ' Each tab page holds its browser as its first child control; this is the first tab.
@@ -148,8 +140,8 @@ Implements IMessageFilter
         ' Every argument containing "http" or "www" is sent in turn to the first tab.
         If commandLineArgs.Length > 1 Then
             For x3 = 0 To commandLineArgs.Length - 1
-                If commandLineArgs(x3).ToString.IndexOf("http") > -1 = True Or commandLineArgs(x3).ToString.IndexOf("www") > -1 = True Then
-                    browser2.Navigate2(CType(commandLineArgs(x3).ToString, Object))
+                If commandLineArgs(x3).IndexOf("http") > -1 = True Or commandLineArgs(x3).IndexOf("www") > -1 = True Then
+                    browser2.Navigate2(commandLineArgs(x3))
                 End If
             Next x3
         Else
@@ -339,7 +331,7 @@ Implements IMessageFilter
             regVersion.Close()
         Else
             browser2 = CType(TabStrip1.Controls(selectedTab).Controls(0), AxWebBrowser)
-            browser2.Navigate2(CType(searchString.Replace("<<keyword>>", Uri.EscapeDataString(addressString)), Object))
+            browser2.Navigate2(searchString.Replace("<<keyword>>", Uri.EscapeDataString(addressString)))
 
             cb_search.Text = addressString
             cb_search.Select()
@@ -380,7 +372,7 @@ Implements IMessageFilter
         Dim ItemLine As String
         If cb_search.Text <> "" Then
             browser2 = CType(TabStrip1.Controls(selectedTab).Controls(0), AxWebBrowser)
-            browser2.Navigate2(CType(searchString.Replace("<<keyword>>", Uri.EscapeDataString(cb_search.Text)), Object))
+            browser2.Navigate2(searchString.Replace("<<keyword>>", Uri.EscapeDataString(cb_search.Text)))
             cb_search.Select()
             searchTermExists = False
             keyValue = "Software\PelsaTra\SecurityBrowser"

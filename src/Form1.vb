@@ -43,13 +43,6 @@ Partial Public Class Form1
     ''' Declared without a type, so this is an Object and its uses are late-bound.
     ''' </summary>
     Dim EndOfFile
-    ''' <summary>
-    ''' Each Begin call returns one of these handles. The matching End call must get that same
-    ''' handle, so one field is kept for each pending call.
-    ''' </summary>
-    Dim ar As IAsyncResult
-    Dim ar2 As IAsyncResult
-    Dim ar3 As IAsyncResult
 
     ''' <summary>
     ''' WithEvents ties Handles clauses to whichever object this holds. Assigning a new instance
@@ -117,7 +110,6 @@ Partial Public Class Form1
     Private lgBrush As LinearGradientBrush
     Private startColor As Color
     Private endColor As Color
-    Private fileexists As Boolean
     Private x3 As Short
     Private currentDomain2 As String
     Private Domainindex As Short

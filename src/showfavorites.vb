@@ -22,7 +22,7 @@ Public Class ShowFavorites
         Dim flo As System.IO.FileInfo
 
         For ff = 0 To fList.Length - 1
-            f = fList(ff).ToString
+            f = fList(ff)
             flo = New System.IO.FileInfo(f)
 
 
