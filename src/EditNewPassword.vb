@@ -55,10 +55,10 @@ Partial Public Class EditNewPassword
                 fs = New FileStream(installFolder & "precords.txt", FileMode.Append)
                 sw = New StreamWriter(fs)
 
-                sw.Write(ConvertString(txtbox_url.Text) & Chr(13) & Chr(10))
-                sw.Write(ConvertString(txtbox_record_name.Text) & Chr(13) & Chr(10))
-                sw.Write(ConvertString(txtbox_username.Text) & Chr(13) & Chr(10))
-                sw.Write(ConvertString(txtbox_password.Text) & Chr(13) & Chr(10))
+                sw.Write(ConvertString(txtbox_url.Text) & vbCrLf)
+                sw.Write(ConvertString(txtbox_record_name.Text) & vbCrLf)
+                sw.Write(ConvertString(txtbox_username.Text) & vbCrLf)
+                sw.Write(ConvertString(txtbox_password.Text) & vbCrLf)
                 sw.Close()
                 fs.Close()
 

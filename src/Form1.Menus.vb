@@ -218,7 +218,7 @@ Partial Public Class Form1
         Static CTRL As Boolean
         ' Only the low 16 bits of WParam are kept, so the key code is compared without any
         ' high-word flags.
-        Dim key As Keys = m.WParam.ToInt32 And &HFFFF
+        Dim key As Keys = m.WParam.ToInt32 And Keys.KeyCode
 
         ' check for a click on the close button of my Form's Window ----------
         ' PreFilter Message TRAPS ALL windows Messages for our APP
@@ -233,7 +233,7 @@ Partial Public Class Form1
         End If
 
         ' detect F5 and set Refresh ------------------
-        If m.WParam = CType(116, IntPtr) And m.Msg = &H100 Then
+        If m.WParam = CType(Keys.F5, IntPtr) And m.Msg = &H100 Then
             pic_refresh_Click(Nothing, Nothing) ' mimic click on toolstripbutton
             Return True
         End If

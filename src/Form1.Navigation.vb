@@ -405,7 +405,7 @@ Implements IMessageFilter
 
 
     Private Sub Form1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
-        If e.KeyChar = Chr(13) Then 'only execute if a return is detected
+        If e.KeyChar = ControlChars.Cr Then 'only execute if a return is detected
             ' Marking Enter as handled stops its default processing. goSearch decides whether
             ' Enter searches or navigates.
             e.Handled = True

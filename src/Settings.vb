@@ -94,10 +94,10 @@ Public Class Settings
         Dim fs As New FileStream(installFolder & "precords.txt", FileMode.Create)
         Dim sw As New StreamWriter(fs)
         For Each record As ListViewItem In lv_records.Items
-            sw.Write(ConvertString(record.SubItems(1).Text) & Chr(13) & Chr(10))
-            sw.Write(ConvertString(record.SubItems(0).Text) & Chr(13) & Chr(10))
-            sw.Write(ConvertString(record.SubItems(2).Text) & Chr(13) & Chr(10))
-            sw.Write(ConvertString(record.SubItems(3).Text) & Chr(13) & Chr(10))
+            sw.Write(ConvertString(record.SubItems(1).Text) & vbCrLf)
+            sw.Write(ConvertString(record.SubItems(0).Text) & vbCrLf)
+            sw.Write(ConvertString(record.SubItems(2).Text) & vbCrLf)
+            sw.Write(ConvertString(record.SubItems(3).Text) & vbCrLf)
         Next
         sw.Close()
         fs.Close()

@@ -35,7 +35,7 @@ Public Class Favorites
         name = name.Replace("<", "")
         name = name.Replace("|", "")
         name = name.Replace("*", "")
-        name = name.Replace(Chr(34), "")
+        name = name.Replace(ControlChars.Quote, "")
         Me.txtbox_name.Text = name
         browserURL2 = browserURL
     End Sub
@@ -44,7 +44,7 @@ Public Class Favorites
         Dim fs As FileStream
         AddName(txtbox_name.Text, browserURL2) ' the name as edited, without what a file name can't hold
         ' Lines of the shortcut file are separated by a carriage return only.
-        Dim shortcut As String = "BASEURL=" & browserURL2 & Chr(13) & "[INTERNETSHORTCUT]" & Chr(13) & "URL=" & browserURL2 & Chr(13)
+        Dim shortcut As String = "BASEURL=" & browserURL2 & vbCr & "[INTERNETSHORTCUT]" & vbCr & "URL=" & browserURL2 & vbCr
         ' FileMode.Create replaces any existing favorite with the same name.
         Try
             fs = New FileStream(installFolder & "favorites/" & txtbox_name.Text & ".url", FileMode.Create)
