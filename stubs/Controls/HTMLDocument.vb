@@ -57,9 +57,9 @@ Namespace mshtml
             End Get
         End Property
 
-        Public Function getElementsByTagName(ByVal v As String) As HTMLElementCollection
+        Public Function getElementsByTagName(ByVal tagName As String) As HTMLElementCollection
             Dim found As New List(Of HTMLTextAreaElement)
-            For Each node As HtmlNode In page.DocumentNode.Descendants(v.ToLower())
+            For Each node As HtmlNode In page.DocumentNode.Descendants(tagName.ToLower())
                 found.Add(New HTMLInputElement(node, Me))
             Next
             Return New HTMLElementCollection(found)
